@@ -50,6 +50,7 @@ Partial Public Class MainForm2
 
     Public Sub New()
         InitializeComponent()
+        SelectedSlotLabel = SelectionHintLabel
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -75,6 +76,7 @@ Partial Public Class MainForm2
         RefreshAll()
         ' Forces the first tick to fill the grids and run the auto-save.
         _isDirty2 = True
+        ClockTimer.Interval = PollIntervalMs
         ClockTimer.Start()
     End Sub
     Private Sub OnFormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed

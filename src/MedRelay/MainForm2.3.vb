@@ -145,7 +145,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub ConfirmClicked(ByVal sender As Object, ByVal e As EventArgs) Handles checkInButton.Click
+    Private Sub ConfirmClicked(ByVal sender As Object, ByVal e As EventArgs) Handles SendTestTextButton.Click
         Dim checkIn As Ticket = SelectedSlot()
         If (checkIn Is Nothing) Then
             MessageBox.Show(Me, "Select a dose row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -154,7 +154,7 @@ Partial Public Class MainForm2
         ConfirmCheckIn(checkIn, "In-app check-in")
     End Sub
 
-    Private Sub SimulateSmsReply(ByVal sender As Object, ByVal e As EventArgs) Handles simulateSmsButton.Click
+    Private Sub SimulateSmsReply(ByVal sender As Object, ByVal e As EventArgs) Handles SimulateReplyButton.Click
         Dim checkIn As Ticket = SelectedSlot()
         If (checkIn Is Nothing) Then
             MessageBox.Show(Me, "Select a dose row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -188,7 +188,7 @@ Partial Public Class MainForm2
         ConfirmCheckIn(checkIn, contact.Title & " (SMS reply)")
     End Sub
 
-    Private Sub SkipClicked(ByVal sender As Object, ByVal e As EventArgs) Handles skipDoseButton.Click
+    Private Sub SkipClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ShowLogButton.Click
         Dim checkIn As Ticket = SelectedSlot()
         If (checkIn Is Nothing) Then
             MessageBox.Show(Me, "Select a dose row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -210,7 +210,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub RebuildClicked(ByVal sender As Object, ByVal e As EventArgs) Handles rebuildPlanButton.Click
+    Private Sub RebuildClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ExportCsvButton.Click
         Dim answer As DialogResult = MessageBox.Show(Me, "Rebuilding resets today's statuses and confirmations. Continue?", "MedRelay", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If (answer <> DialogResult.Yes) Then
             Return
@@ -225,7 +225,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub OnStateActionClicked(ByVal sender As Object, ByVal e As EventArgs) Handles doseGrid.SelectionChanged
+    Private Sub OnStateActionClicked(ByVal sender As Object, ByVal e As EventArgs) Handles CheckInGrid.SelectionChanged
         UpdateSelectedLabel()
     End Sub
 
@@ -261,8 +261,9 @@ Partial Public Class MainForm2
             End If
         Next
 
-        ' drop the rows of medications that were deleted from the schedule
-        _checkIns.RemoveAll(Function(c) (Not _doses.Any(Function(d) (d.RecordId = c.RecordRef))))
+        ' drop the open rows of medications that were deleted from the schedule; settled rows
+        ' stay as today's history
+        _checkIns.RemoveAll(AddressOf IsSlotActionable)
         _isDirty2 = True
     End Sub
 
@@ -330,11 +331,11 @@ Partial Public Class MainForm2
                     New XAttribute("minute", CStr(dose.Score)), _
                     New XAttribute("notes", dose.Notes)))), _
                 New XElement("family", _contacts.Select(Function(contact) New XElement("relative", _
-                    New XAttribute("order", contact.Order), _
+                    New XAttribute("id", contact.ItemCode), _
                     New XAttribute("name", contact.Title), _
                     New XAttribute("phone", contact.Category), _
                     New XAttribute("timeout", CStr(contact.Timeout)), _
-                    New XAttribute("relationship", contact.Relationship)))), _
+                    New XAttribute("relationship", contact.Tag)))), _
                 New XElement("checkIns", _checkIns.Select(Function(checkIn) New XElement("checkIn", _
                     New XAttribute("id", checkIn.TicketNumber), _
                     New XAttribute("medId", checkIn.RecordRef), _

@@ -45,8 +45,11 @@ Partial Public Class MainForm2
                         .RecordId = ParseIntOrDefault(ReadAttributeText(doseElement, "id"), 0),
                         .Hour = ClampInt(ParseIntOrDefault(ReadAttributeText(doseElement, "hour"), 8), 0, 23),
                         .Score = ClampInt(ParseIntOrDefault(ReadAttributeText(doseElement, "minute"), 0), 0, 59),
-                        .Name = ReadElementText(doseElement, "name"),
-                        .Description = ReadElementText(doseElement, "detail")
+                        .Name = ReadAttributeText(doseElement, "name"),
+                        .Description = ReadAttributeText(doseElement, "strength"),
+                        .Nurse = ReadAttributeText(doseElement, "nurse"),
+                        .Doctor = ReadAttributeText(doseElement, "doctor"),
+                        .Notes = ReadAttributeText(doseElement, "notes")
                     })
                 Next
             End If
@@ -54,12 +57,13 @@ Partial Public Class MainForm2
             _contacts.Clear()
             Dim familyElement As XElement = root.Element("family")
             If familyElement IsNot Nothing Then
-                For Each contactElement As XElement In familyElement.Elements("contact")
+                For Each contactElement As XElement In familyElement.Elements("relative")
                     _contacts.Add(New TaggedItem With {
                         .ItemCode = ParseIntOrDefault(ReadAttributeText(contactElement, "id"), 0),
-                        .Title = ReadElementText(contactElement, "name"),
-                        .Category = ReadElementText(contactElement, "phone"),
-                        .Tag = ReadElementText(contactElement, "relationship")
+                        .Title = ReadAttributeText(contactElement, "name"),
+                        .Category = ReadAttributeText(contactElement, "phone"),
+                        .Timeout = ParseIntOrDefault(ReadAttributeText(contactElement, "timeout"), 0),
+                        .Tag = ReadAttributeText(contactElement, "relationship")
                     })
                 Next
             End If
@@ -69,7 +73,7 @@ Partial Public Class MainForm2
             ' Check-ins are restored only when the saved plan date is today; a file from an
             ' earlier day leaves the list empty so yesterday's slots never carry over.
             If (checkInsElement IsNot Nothing) AndAlso (PlanDate = Date.Today) Then
-                For Each slotElement As XElement In checkInsElement.Elements("slot")
+                For Each slotElement As XElement In checkInsElement.Elements("checkIn")
                     Dim slotStatus As String = ReadAttributeText(slotElement, "status")
                     ' Any status outside the five known values, including a missing attribute, is
                     ' read back as Pending.
@@ -77,17 +81,17 @@ Partial Public Class MainForm2
                    (slotStatus <> "Skipped") AndAlso (slotStatus <> "Unresolved") Then slotStatus = PendingStatus
                     _checkIns.Add(New Ticket With {
                         .TicketNumber = ParseIntOrDefault(ReadAttributeText(slotElement, "id"), 0),
-                        .RecordRef = ParseIntOrDefault(ReadAttributeText(slotElement, "doseId"), 0),
-                        .Created = ParseDateOrDefault(ReadAttributeText(slotElement, "dueAt"), Date.Now),
+                        .RecordRef = ParseIntOrDefault(ReadAttributeText(slotElement, "medId"), 0),
+                        .Created = ParseDateOrDefault(ReadAttributeText(slotElement, "original"), Date.Now),
                         .Status = slotStatus,
-                        .Priority = ParseIntOrDefault(ReadAttributeText(slotElement, "chainIndex"), 0),
-                        .Level = ParseIntOrDefault(ReadAttributeText(slotElement, "chainPass"), 1),
-                        .Due = ParseDateOrDefault(ReadAttributeText(slotElement, "lastTextAt"), Date.Now),
-                        .IsClosed = ParseBoolOrDefault(ReadAttributeText(slotElement, "noChainNotified"), False),
+                        .Priority = ParseIntOrDefault(ReadAttributeText(slotElement, "level"), 0),
+                        .Level = ParseIntOrDefault(ReadAttributeText(slotElement, "pass"), 1),
+                        .Due = ParseDateOrDefault(ReadAttributeText(slotElement, "lastNotifyAt"), Date.Now),
+                        .IsClosed = ParseBoolOrDefault(ReadAttributeText(slotElement, "paused"), False),
                         .Updated = ParseDateOrDefault(ReadAttributeText(slotElement, "confirmedAt"), Date.MinValue),
-                        .Owner = ReadElementText(slotElement, "name"),
-                        .Assignee = ReadElementText(slotElement, "detail"),
-                        .Notes = ReadElementText(slotElement, "confirmedBy")
+                        .Owner = ReadAttributeText(slotElement, "drug"),
+                        .Assignee = ReadAttributeText(slotElement, "strength"),
+                        .Notes = ReadAttributeText(slotElement, "confirmedBy")
                     })
                 Next
             End If
@@ -95,13 +99,13 @@ Partial Public Class MainForm2
             _outbox.Clear()
             Dim outboxElement As XElement = root.Element("outbox")
             If outboxElement IsNot Nothing Then
-                For Each textElement As XElement In outboxElement.Elements("text")
+                For Each textElement As XElement In outboxElement.Elements("message")
                     _outbox.Add(New AuditEntry With {
-                        .Timestamp = ParseDateOrDefault(ReadAttributeText(textElement, "sentAt"), Date.Now),
-                        .Reference = ReadAttributeText(textElement, "category"),
-                        .Author = ReadElementText(textElement, "name"),
-                        .Source = ReadElementText(textElement, "phone"),
-                        .Comment = ReadElementText(textElement, "body")
+                        .Timestamp = ParseDateOrDefault(ReadAttributeText(textElement, "time"), Date.Now),
+                        .Reference = ReadAttributeText(textElement, "kind"),
+                        .Author = ReadAttributeText(textElement, "to"),
+                        .Source = ReadAttributeText(textElement, "phone"),
+                        .Comment = ReadAttributeText(textElement, "body")
                     })
                 Next
             End If
@@ -112,7 +116,7 @@ Partial Public Class MainForm2
             InboxList.Items.Clear()
             Dim journalElement As XElement = root.Element("journal")
             If journalElement IsNot Nothing Then
-                For Each lineElement As XElement In journalElement.Elements("line")
+                For Each lineElement As XElement In journalElement.Elements("entry")
                     Journal.Add(lineElement.Value)
                 Next
                 ' AddRange is skipped for an empty journal.
@@ -262,7 +266,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Rules ---
-    Private Sub SaveRules(sender As Object, e As EventArgs) Handles SaveRulesButton.Click
+    Private Sub SaveRules(sender As Object, e As EventArgs) Handles ResetScheduleButton.Click
         Settings.FirstLimit = CInt(GraceInput.Value)
         Settings.SecondLimit = CInt(SnoozePicker.Value)
         Settings.ThirdLimit = CInt(MaxMissedPicker.Value)
@@ -277,7 +281,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Recipient profile ---
-    Private Sub SaveRecipient(sender As Object, e As EventArgs) Handles SaveRecipientButton.Click
+    Private Sub SaveRecipient(sender As Object, e As EventArgs) Handles AddRelativeButton.Click
         Dim recipientName = DoseNameBox.Text.Trim()
         ' A blank name is rejected before any field changes.
         If recipientName = "" Then
@@ -319,7 +323,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Schedule tab ---
-    Private Sub AddDose(sender As Object, e As EventArgs) Handles AddDoseButton.Click
+    Private Sub AddDose(sender As Object, e As EventArgs) Handles RemoveRelativeButton.Click
         Dim medName = MedicationNameBox.Text.Trim()
         If medName = "" Then
             MessageBox.Show(Me, "Enter the medication name.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -343,7 +347,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub UpdateSelectedDose(sender As Object, e As EventArgs) Handles UpdateDoseButton.Click
+    Private Sub UpdateSelectedDose(sender As Object, e As EventArgs) Handles MoveUpButton.Click
         Dim doseId = SelectedDoseId()
         ' 0 is treated as no selection.
         If doseId = 0 Then
@@ -369,7 +373,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub RemoveSelectedDose(sender As Object, e As EventArgs) Handles RemoveDoseButton.Click
+    Private Sub RemoveSelectedDose(sender As Object, e As EventArgs) Handles MoveDownButton.Click
         Dim doseId = SelectedDoseId()
         If doseId = 0 Then
             MessageBox.Show(Me, "Select a schedule row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -398,7 +402,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Family Escalation Chain tab ---
-    Private Sub AddContact(sender As Object, e As EventArgs) Handles AddContactButton.Click
+    Private Sub AddContact(sender As Object, e As EventArgs) Handles SaveCarePlanButton.Click
         Dim relativeName = RelativeNameBox.Text.Trim()
         Dim phone = RelativePhoneBox.Text.Trim()
         If relativeName = "" Then
@@ -424,7 +428,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub UpdateSelectedContact(sender As Object, e As EventArgs) Handles UpdateContactButton.Click
+    Private Sub UpdateSelectedContact(sender As Object, e As EventArgs) Handles AddPatientButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then
             MessageBox.Show(Me, "Select a relative row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -448,7 +452,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub RemoveSelectedContact(sender As Object, e As EventArgs) Handles RemoveContactButton.Click
+    Private Sub RemoveSelectedContact(sender As Object, e As EventArgs) Handles RemovePatientButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then
             MessageBox.Show(Me, "Select a relative row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -463,7 +467,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub MoveContactUp(sender As Object, e As EventArgs) Handles MoveContactUpButton.Click
+    Private Sub MoveContactUp(sender As Object, e As EventArgs) Handles MarkTakenButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then Return
         ' The order of _contacts is the order relatives are texted, so swapping two entries
@@ -480,7 +484,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub MoveContactDown(sender As Object, e As EventArgs) Handles MoveContactDownButton.Click
+    Private Sub MoveContactDown(sender As Object, e As EventArgs) Handles ClearLogButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then Return
         Dim index = _contacts.FindIndex(Function(c As TaggedItem) c.ItemCode = contactId)

@@ -10,7 +10,7 @@ Partial Public Class MainForm2
     ''' it.
     ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overridable Sub ReleaseResources(ByVal disposing As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' The Finally block lets the base form release its handle and components even if a Dispose
         ' call above throws.
         Try
@@ -63,7 +63,7 @@ Partial Public Class MainForm2
     Friend JournalPage As System.Windows.Forms.TabPage
     Friend OutboxPage As System.Windows.Forms.TabPage
     Friend SettingsPage As System.Windows.Forms.TabPage
-    Friend DoseDetailsGroup As System.Windows.Forms.GroupBox
+    Friend CareRecipientGroup As System.Windows.Forms.GroupBox
     Friend DoseNameLabel As System.Windows.Forms.Label
     Friend DoseNameBox As System.Windows.Forms.TextBox
     Friend DoseTimeLabel As System.Windows.Forms.Label
@@ -76,7 +76,7 @@ Partial Public Class MainForm2
     Friend MedicationNameBox As System.Windows.Forms.TextBox
     Friend QuantityLabel As System.Windows.Forms.Label
     Friend MedicationDetailBox As System.Windows.Forms.TextBox
-    Friend DoseHourLabel As System.Windows.Forms.Label
+    Friend DueHourLabel As System.Windows.Forms.Label
     Friend DoseHourInput As System.Windows.Forms.NumericUpDown
     Friend RepeatLabel As System.Windows.Forms.Label
     Friend DoseMinuteInput As System.Windows.Forms.NumericUpDown
@@ -128,7 +128,7 @@ Partial Public Class MainForm2
     Friend WithEvents simulateReplyButton As System.Windows.Forms.Button
     Friend WithEvents skipDoseButton As System.Windows.Forms.Button
     Friend WithEvents rebuildPlanButton As System.Windows.Forms.Button
-    Friend CheckInHintLabel As System.Windows.Forms.Label
+    Friend SelectionHintLabel As System.Windows.Forms.Label
     Friend InboxGroup As System.Windows.Forms.GroupBox
     Friend InboxList As System.Windows.Forms.ListBox
     Friend InboxCountLabel As System.Windows.Forms.Label

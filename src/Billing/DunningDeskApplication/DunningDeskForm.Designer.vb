@@ -1,6 +1,6 @@
-Namespace MedRelay
+Namespace Billing.DunningDeskApplication
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class MainForm
+Partial Class DunningDeskForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
