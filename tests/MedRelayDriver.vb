@@ -68,15 +68,19 @@ Public Class MedRelayDriver
         Find(Of Control)(name).Text = value
     End Sub
 
-    ''' <summary>Brings the button's tab to the front, as a user must, and clicks it.</summary>
-    Public Sub Click(name As String)
-        Dim button = Find(Of Button)(name)
-        Dim page = button.Parent
+    ''' <summary>Brings the control's tab to the front, as a user must before using it.</summary>
+    Private Function Front(Of T As Control)(name As String) As T
+        Dim found = Find(Of T)(name)
+        Dim page As Control = found.Parent
         While Not TypeOf page Is TabPage
             page = page.Parent
         End While
         CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
-        button.PerformClick()
+        Return found
+    End Function
+
+    Public Sub Click(name As String)
+        Front(Of Button)(name).PerformClick()
     End Sub
 
     Public Sub Menu(name As String)
@@ -89,7 +93,7 @@ Public Class MedRelayDriver
     End Function
 
     Public Sub SelectRow(grid As String, index As Integer)
-        Dim view = Find(Of DataGridView)(grid)
+        Dim view = Front(Of DataGridView)(grid)
         view.CurrentCell = view.Rows(index).Cells(0)
     End Sub
 
