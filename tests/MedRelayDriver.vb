@@ -56,8 +56,15 @@ Public Class MedRelayDriver
                 New XAttribute("id", i), New XAttribute("name", "Relative " & i), New XAttribute("phone", "+1 555 010 000" & i), New XAttribute("relationship", "Son")))))
     End Function
 
+    ''' <summary>Finds a control and, as a user must before using it, brings its tab to the front.</summary>
     Public Function Find(Of T As Control)(name As String) As T
-        Return CType(Form.Controls.Find(name, True).Single(), T)
+        Dim found = CType(Form.Controls.Find(name, True).Single(), T)
+        Dim page As Control = found.Parent
+        While Not TypeOf page Is TabPage
+            page = page.Parent
+        End While
+        CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
+        Return found
     End Function
 
     Public Function Text(name As String) As String
@@ -68,23 +75,13 @@ Public Class MedRelayDriver
         Find(Of Control)(name).Text = value
     End Sub
 
-    ''' <summary>Brings the control's tab to the front, as a user must before using it.</summary>
-    Private Function Front(Of T As Control)(name As String) As T
-        Dim found = Find(Of T)(name)
-        Dim page As Control = found.Parent
-        While Not TypeOf page Is TabPage
-            page = page.Parent
-        End While
-        CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
-        Return found
-    End Function
-
     Public Sub Click(name As String)
-        Front(Of Button)(name).PerformClick()
+        Find(Of Button)(name).PerformClick()
     End Sub
 
     Public Sub Menu(name As String)
-        Form.Controls.OfType(Of MenuStrip)().Single().Items.Find(name, True).Single().PerformClick()
+        Dim menus = Form.Controls.OfType(Of MenuStrip)().Single().Items.OfType(Of ToolStripMenuItem)()
+        menus.SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).Single(Function(i) i.Name = name).PerformClick()
     End Sub
 
     ''' <summary>The text of one column in every row of a grid.</summary>
@@ -93,7 +90,7 @@ Public Class MedRelayDriver
     End Function
 
     Public Sub SelectRow(grid As String, index As Integer)
-        Dim view = Front(Of DataGridView)(grid)
+        Dim view = Find(Of DataGridView)(grid)
         view.CurrentCell = view.Rows(index).Cells(0)
     End Sub
 
