@@ -1,6 +1,3 @@
-Imports System.Diagnostics
-Imports System.Threading
-
 ''' <summary>The program started as a user starts it: mono App.exe, with and without "dunning".</summary>
 Public Class StartTests
 
