@@ -56,7 +56,7 @@ Public Class BillingTests
 
     <Fact>
     Public Sub BuildFilePathAndWriteTextFileWriteTheExportFile()
-        Dim folder = Path.Combine(Path.GetTempPath(), "medrelay-tests", Guid.NewGuid().ToString("N"))
+        Dim folder = MedRelayDriver.TempPath()
         Directory.CreateDirectory(folder)
         Dim target = BuildFilePath(folder, "inv.v2", ".csv")
         Assert.Equal(Path.Combine(folder, "inv_v2.csv"), target)

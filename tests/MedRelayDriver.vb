@@ -21,7 +21,7 @@ Public Class MedRelayDriver
     Private ReadOnly _watch As New System.Windows.Forms.Timer With {.Interval = 50}
 
     Public Sub New(Optional state As XElement = Nothing, Optional folder As String = Nothing)
-        Me.Folder = If(folder, Path.Combine(Path.GetTempPath(), "medrelay-tests", Guid.NewGuid().ToString("N")))
+        Me.Folder = If(folder, TempPath())
         Directory.CreateDirectory(Path.GetDirectoryName(StatePath))
         ' Mono puts ApplicationData, where MedRelay keeps its state file, under XDG_CONFIG_HOME.
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Me.Folder)
@@ -32,6 +32,13 @@ Public Class MedRelayDriver
         Form.Show()
         Pump(700)
     End Sub
+
+    ''' <summary>A new path under the tests' own temp folder, whose parent folder exists.</summary>
+    Public Shared Function TempPath(Optional extension As String = "") As String
+        Dim parent = Path.Combine(Path.GetTempPath(), "medrelay-tests")
+        Directory.CreateDirectory(parent)
+        Return Path.Combine(parent, Guid.NewGuid().ToString("N") & extension)
+    End Function
 
     Public ReadOnly Property StatePath As String
         Get

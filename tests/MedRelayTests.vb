@@ -13,11 +13,6 @@ Public Class MedRelayTests
         Return app.Find(Of ListBox)("activityList").Items.Cast(Of String)().ToArray()
     End Function
 
-    Private Shared Function TempTextFile() As String
-        Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "medrelay-tests"))
-        Return Path.Combine(Path.GetTempPath(), "medrelay-tests", Guid.NewGuid().ToString("N") & ".txt")
-    End Function
-
     Private Shared Sub AssertSameState(expected As XElement, actual As XElement)
         For Each section In {"planDate", "recipient", "settings", "schedule", "family", "checkIns", "outbox"}
             Assert.Equal(expected.Element(section).ToString(), actual.Element(section).ToString())
@@ -289,7 +284,7 @@ Public Class MedRelayTests
 
     <Fact>
     Public Sub OutboxPreviewsClearsAndExportsTextsOldestFirst()
-        Dim export = TempTextFile()
+        Dim export = MedRelayDriver.TempPath(".txt")
         Using app As New MedRelayDriver(MedRelayDriver.State(1, 2))
             app.SelectRow("checkInGrid", 0)
             app.Click("markTakenButton")
@@ -314,7 +309,7 @@ Public Class MedRelayTests
 
     <Fact>
     Public Sub FileMenuExportsTheJournalSavesReloadsAndSavesOnExit()
-        Dim export = TempTextFile()
+        Dim export = MedRelayDriver.TempPath(".txt")
         Using app As New MedRelayDriver(MedRelayDriver.State(1, 1))
             app.Answers.Enqueue(export)
             app.Menu("exportJournalMenuItem")

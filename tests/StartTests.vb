@@ -9,7 +9,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstRunOpensMedRelayWithTheSampleFamilyAndWritesItsStateFile()
-        Dim folder = Path.Combine(Path.GetTempPath(), "medrelay-tests", Guid.NewGuid().ToString("N"))
+        Dim folder = MedRelayDriver.TempPath()
         Dim stateFile = Path.Combine(folder, "MedRelay", "relay-state.xml")
         Using program = Start(folder, "")
             Dim state As XElement = Nothing
@@ -33,7 +33,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub DunningOnTheCommandLineOpensTheDunningDeskWindowInstead()
-        Dim folder = Path.Combine(Path.GetTempPath(), "medrelay-tests", Guid.NewGuid().ToString("N"))
+        Dim folder = MedRelayDriver.TempPath()
         Using program = Start(folder, "dunning")
             ' MedRelay writes its state file as soon as its window loads; DunningDesk keeps running
             ' without one.
