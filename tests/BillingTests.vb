@@ -37,6 +37,7 @@ Public Class BillingTests
     Public Sub JoinRowsToTextKeepsEachFieldInItsColumn()
         Dim rows As New List(Of List(Of String)) From {New List(Of String) From {"INV-1", "Acme, Inc."}, New List(Of String) From {"INV-2", "Line" & vbCrLf & "two"}}
         Assert.Equal("INV-1,Acme  Inc." & Environment.NewLine & "INV-2,Line two", JoinRowsToText(rows))
+        Assert.Equal("a b c", JoinRowsToText(New List(Of List(Of String)) From {New List(Of String) From {"a" & vbLf & "b" & vbCr & "c"}}))
         Assert.Equal("", JoinRowsToText(Nothing))
     End Sub
 
@@ -44,7 +45,22 @@ Public Class BillingTests
     Public Sub ToJsonTextEscapesQuotesAndPutsNoCommaAfterTheLastPair()
         Dim fields As New Dictionary(Of String, String) From {{"id", "INV-1"}, {"note", "say ""hi"""}}
         Assert.Equal(String.Join(Environment.NewLine, "{", "  ""id"": ""INV-1"",", "  ""note"": ""say \""hi\""""", "}"), ToJsonText(fields))
+        Dim notes As New Dictionary(Of String, String) From {{"notes", "C:\bills" & vbCrLf & vbTab & "paid"}}
+        Assert.Equal(String.Join(Environment.NewLine, "{", "  ""notes"": ""C:\\bills\u000d\u000a\u0009paid""", "}"), ToJsonText(notes))
         Assert.Equal("{}", ToJsonText(New Dictionary(Of String, String)))
+    End Sub
+
+    <Fact>
+    Public Sub DashboardKeepsTheBillingListAndItsSearchControlsInSight()
+        Using form As New DunningDeskForm()
+            form.Show()
+            Application.DoEvents()
+            Dim find = Function(name As String) form.Controls.Find(name, True).Single().Bounds
+            Assert.False(find("StatisticsGroupBox").IntersectsWith(find("BillingListGroupBox")))
+            For Each name In {"SearchText", "CriteriaBox", "ApplyCriteriaButton", "ClearCriteriaButton"}
+                Assert.False(find("BillingDataGrid").IntersectsWith(find(name)), name)
+            Next
+        End Using
     End Sub
 
     <Fact>

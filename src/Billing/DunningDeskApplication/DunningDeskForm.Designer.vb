@@ -233,8 +233,8 @@ Partial Class DunningDeskForm
         '
         'DashboardTabPage
         '
-        Me.DashboardTabPage.Controls.Add(Me.StatisticsGroupBox)
         Me.DashboardTabPage.Controls.Add(Me.BillingListGroupBox)
+        Me.DashboardTabPage.Controls.Add(Me.StatisticsGroupBox)
         Me.DashboardTabPage.Location = New System.Drawing.Point(4, 22)
         Me.DashboardTabPage.Name = "DashboardTabPage"
         Me.DashboardTabPage.Padding = New System.Windows.Forms.Padding(3)
@@ -337,7 +337,9 @@ Partial Class DunningDeskForm
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.BillingDataGrid.DefaultCellStyle = DataGridViewCellStyle2
-        Me.BillingDataGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.BillingDataGrid.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.BillingDataGrid.Location = New System.Drawing.Point(3, 16)
         Me.BillingDataGrid.Name = "BillingDataGrid"
         Me.BillingDataGrid.ReadOnly = True
@@ -349,7 +351,7 @@ Partial Class DunningDeskForm
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.BillingDataGrid.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
-        Me.BillingDataGrid.Size = New System.Drawing.Size(1004, 439)
+        Me.BillingDataGrid.Size = New System.Drawing.Size(1004, 405)
         Me.BillingDataGrid.TabIndex = 0
         '
         'SearchText

@@ -15,7 +15,7 @@ Public Module TextFormatter
             For Each field In row
                 ' Commas inside a field become spaces so each field stays in its own column.
                 Dim f As String = field.Replace(",", " ")
-                f = f.Replace(vbCrLf, " ")
+                f = f.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                 cleanRow.Add(f)
             Next
 
@@ -42,8 +42,8 @@ Public Module TextFormatter
             Dim key As String = kvp.Key
             Dim val As String = kvp.Value
 
-            Dim escapedKey As String = """" & key.Replace("""", "\""") & """"
-            Dim escapedVal As String = """" & val.Replace("""", "\""") & """"
+            Dim escapedKey As String = """" & EscapeJson(key) & """"
+            Dim escapedVal As String = """" & EscapeJson(val) & """"
 
             ' The last pair gets no trailing comma; with three pairs, commas follow only the first
             ' two.
@@ -55,6 +55,12 @@ Public Module TextFormatter
         lines.Add("}")
 
         Return String.Join(Environment.NewLine, lines)
+    End Function
+
+    Private Function EscapeJson(text As String) As String
+        ' Backslashes go first, so the ones added for quotes and control characters stay single.
+        Dim escaped As String = text.Replace("\", "\\").Replace("""", "\""")
+        Return System.Text.RegularExpressions.Regex.Replace(escaped, "[\x00-\x1F]", Function(m) "\u" & AscW(m.Value).ToString("x4"))
     End Function
 
     Public Function FormatTable(headers As List(Of String), data As List(Of List(Of String))) As String
