@@ -6,32 +6,11 @@ Partial Public Class MainForm2
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents ClockTimer As System.Windows.Forms.Timer
-    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenStateMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ResetDemoMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExportMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RelativesGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents SaveCarePlanButton As System.Windows.Forms.Button
-    Friend WithEvents AddPatientButton As System.Windows.Forms.Button
-    Friend WithEvents RemovePatientButton As System.Windows.Forms.Button
-    Friend WithEvents ClearLogButton As System.Windows.Forms.Button
     Friend WithEvents PatientsGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents ResetScheduleButton As System.Windows.Forms.Button
-    Friend WithEvents SendTestTextButton As System.Windows.Forms.Button
-    Friend WithEvents ShowLogButton As System.Windows.Forms.Button
-    Friend WithEvents ExportCsvButton As System.Windows.Forms.Button
     Friend WithEvents DueTodayGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents RunNowButton As System.Windows.Forms.Button
-    Friend WithEvents PauseButton As System.Windows.Forms.Button
-    Friend WithEvents ResumeButton As System.Windows.Forms.Button
-    Friend WithEvents ConfirmButton As System.Windows.Forms.Button
-    Friend WithEvents CancelButton As System.Windows.Forms.Button
-    Friend WithEvents BrowseButton As System.Windows.Forms.Button
-    Friend WithEvents DemoModeCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents QuietHoursCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents GraceMinutesUpDown As System.Windows.Forms.NumericUpDown
-    Friend WithEvents EscalationMinutesUpDown As System.Windows.Forms.NumericUpDown
 
     Dim _recipient As New LabelPair
     Dim Journal As New List(Of String)

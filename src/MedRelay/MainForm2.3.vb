@@ -145,7 +145,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub ConfirmClicked(ByVal sender As Object, ByVal e As EventArgs) Handles SendTestTextButton.Click
+    Private Sub ConfirmClicked(ByVal sender As Object, ByVal e As EventArgs) Handles MarkTakenButton.Click
         Dim checkIn As Ticket = SelectedSlot()
         If (checkIn Is Nothing) Then
             MessageBox.Show(Me, "Select a dose row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -188,7 +188,7 @@ Partial Public Class MainForm2
         ConfirmCheckIn(checkIn, contact.Title & " (SMS reply)")
     End Sub
 
-    Private Sub SkipClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ShowLogButton.Click
+    Private Sub SkipClicked(ByVal sender As Object, ByVal e As EventArgs) Handles SkipDoseButton.Click
         Dim checkIn As Ticket = SelectedSlot()
         If (checkIn Is Nothing) Then
             MessageBox.Show(Me, "Select a dose row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -210,7 +210,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub RebuildClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ExportCsvButton.Click
+    Private Sub RebuildClicked(ByVal sender As Object, ByVal e As EventArgs) Handles RebuildPlanButton.Click
         Dim answer As DialogResult = MessageBox.Show(Me, "Rebuilding resets today's statuses and confirmations. Continue?", "MedRelay", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If (answer <> DialogResult.Yes) Then
             Return

@@ -247,14 +247,14 @@ Partial Public Class MainForm2
         AutoSkipCheckBox.Checked = Settings.IsEnabled
         ' Raises OnQuietHoursChanged when the value changes, which also logs and may save.
         QuietHoursCheckBox.Checked = Settings.ShowGrid
-        GraceMinutesUpDown.Value = Settings.Spacing
-        EscalationMinutesUpDown.Value = Settings.Margin
+        QuietStartPick.Value = Settings.Spacing
+        QuietEndPick.Value = Settings.Margin
         ' Quiet-hour bounds can be edited only while quiet hours are on.
-        GraceMinutesUpDown.Enabled = QuietHoursCheckBox.Checked
-        EscalationMinutesUpDown.Enabled = QuietHoursCheckBox.Checked
+        QuietStartPick.Enabled = QuietHoursCheckBox.Checked
+        QuietEndPick.Enabled = QuietHoursCheckBox.Checked
         ' Assigning Checked or Value here raises the change handlers when the value differs. Those
         ' handlers can call SaveIfAutoEnabled, and enabling auto-save calls SaveState directly.
-        DemoModeCheckBox.Checked = Settings.AutoScale
+        AutoSaveBox.Checked = Settings.AutoScale
     End Sub
 
     Private Sub UpdateRulesSummary()
@@ -266,7 +266,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Rules ---
-    Private Sub SaveRules(sender As Object, e As EventArgs) Handles ResetScheduleButton.Click
+    Private Sub SaveRules(sender As Object, e As EventArgs) Handles ApplyRulesButton.Click
         Settings.FirstLimit = CInt(GraceInput.Value)
         Settings.SecondLimit = CInt(SnoozePicker.Value)
         Settings.ThirdLimit = CInt(MaxMissedPicker.Value)
@@ -281,7 +281,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Recipient profile ---
-    Private Sub SaveRecipient(sender As Object, e As EventArgs) Handles AddRelativeButton.Click
+    Private Sub SaveRecipient(sender As Object, e As EventArgs) Handles SaveRecipientButton.Click
         Dim recipientName = DoseNameBox.Text.Trim()
         ' A blank name is rejected before any field changes.
         If recipientName = "" Then
@@ -296,34 +296,34 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub OnAutoSaveChanged(sender As Object, e As EventArgs) Handles DemoModeCheckBox.CheckedChanged
-        Settings.AutoScale = DemoModeCheckBox.Checked
+    Private Sub OnAutoSaveChanged(sender As Object, e As EventArgs) Handles AutoSaveBox.CheckedChanged
+        Settings.AutoScale = AutoSaveBox.Checked
         ' Turning auto-save on writes the file at once so nothing unsaved is left behind. Turning
         ' it off writes nothing.
-        If DemoModeCheckBox.Checked Then SaveState()
-        AppendLog("Auto-save " & If(DemoModeCheckBox.Checked, "enabled.", "disabled."))
+        If AutoSaveBox.Checked Then SaveState()
+        AppendLog("Auto-save " & If(AutoSaveBox.Checked, "enabled.", "disabled."))
     End Sub
 
     Private Sub OnQuietHoursChanged(sender As Object, e As EventArgs) Handles QuietHoursCheckBox.CheckedChanged
         Settings.ShowGrid = QuietHoursCheckBox.Checked
-        GraceMinutesUpDown.Enabled = QuietHoursCheckBox.Checked
-        EscalationMinutesUpDown.Enabled = QuietHoursCheckBox.Checked
+        QuietStartPick.Enabled = QuietHoursCheckBox.Checked
+        QuietEndPick.Enabled = QuietHoursCheckBox.Checked
         AppendLog("Quiet hours " & If(QuietHoursCheckBox.Checked, "enabled (confirmations only).", "disabled."))
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub OnQuietStartChanged(sender As Object, e As EventArgs) Handles GraceMinutesUpDown.ValueChanged
-        Settings.Spacing = CInt(GraceMinutesUpDown.Value)
+    Private Sub OnQuietStartChanged(sender As Object, e As EventArgs) Handles QuietStartPick.ValueChanged
+        Settings.Spacing = CInt(QuietStartPick.Value)
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub OnQuietEndChanged(sender As Object, e As EventArgs) Handles EscalationMinutesUpDown.ValueChanged
-        Settings.Margin = CInt(EscalationMinutesUpDown.Value)
+    Private Sub OnQuietEndChanged(sender As Object, e As EventArgs) Handles QuietEndPick.ValueChanged
+        Settings.Margin = CInt(QuietEndPick.Value)
         SaveIfAutoEnabled()
     End Sub
 
     ' --- Schedule tab ---
-    Private Sub AddDose(sender As Object, e As EventArgs) Handles RemoveRelativeButton.Click
+    Private Sub AddDose(sender As Object, e As EventArgs) Handles AddDoseButton.Click
         Dim medName = MedicationNameBox.Text.Trim()
         If medName = "" Then
             MessageBox.Show(Me, "Enter the medication name.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -347,7 +347,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub UpdateSelectedDose(sender As Object, e As EventArgs) Handles MoveUpButton.Click
+    Private Sub UpdateSelectedDose(sender As Object, e As EventArgs) Handles UpdateDoseButton.Click
         Dim doseId = SelectedDoseId()
         ' 0 is treated as no selection.
         If doseId = 0 Then
@@ -373,7 +373,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub RemoveSelectedDose(sender As Object, e As EventArgs) Handles MoveDownButton.Click
+    Private Sub RemoveSelectedDose(sender As Object, e As EventArgs) Handles RemoveDoseButton.Click
         Dim doseId = SelectedDoseId()
         If doseId = 0 Then
             MessageBox.Show(Me, "Select a schedule row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -402,7 +402,7 @@ Partial Public Class MainForm2
     End Sub
 
     ' --- Family Escalation Chain tab ---
-    Private Sub AddContact(sender As Object, e As EventArgs) Handles SaveCarePlanButton.Click
+    Private Sub AddContact(sender As Object, e As EventArgs) Handles AddRelativeButton.Click
         Dim relativeName = RelativeNameBox.Text.Trim()
         Dim phone = RelativePhoneBox.Text.Trim()
         If relativeName = "" Then
@@ -428,7 +428,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub UpdateSelectedContact(sender As Object, e As EventArgs) Handles AddPatientButton.Click
+    Private Sub UpdateSelectedContact(sender As Object, e As EventArgs) Handles UpdateRelativeButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then
             MessageBox.Show(Me, "Select a relative row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -452,7 +452,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub RemoveSelectedContact(sender As Object, e As EventArgs) Handles RemovePatientButton.Click
+    Private Sub RemoveSelectedContact(sender As Object, e As EventArgs) Handles RemoveRelativeButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then
             MessageBox.Show(Me, "Select a relative row first.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -467,7 +467,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub MoveContactUp(sender As Object, e As EventArgs) Handles MarkTakenButton.Click
+    Private Sub MoveContactUp(sender As Object, e As EventArgs) Handles MoveUpButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then Return
         ' The order of _contacts is the order relatives are texted, so swapping two entries
@@ -484,7 +484,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub MoveContactDown(sender As Object, e As EventArgs) Handles ClearLogButton.Click
+    Private Sub MoveContactDown(sender As Object, e As EventArgs) Handles MoveDownButton.Click
         Dim contactId = SelectedContactId()
         If contactId = 0 Then Return
         Dim index = _contacts.FindIndex(Function(c As TaggedItem) c.ItemCode = contactId)

@@ -228,7 +228,7 @@ Partial Public Class MainForm2
         OutboxFilterBox.Text = "To: " & message.Author & " <" & message.Source & ">" & vbCrLf & "Sent: " & message.Timestamp.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "  |  Kind: " & message.Reference & vbCrLf & vbCrLf & message.Comment
     End Sub
 
-    Private Sub ClearOutbox_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RunNowButton.Click
+    Private Sub ClearOutbox_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearOutboxButton.Click
         ' Settings and check-ins are untouched. Only the simulated text messages are removed.
         _outbox.Clear()
         RefreshOutbox()
@@ -238,7 +238,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub ExportOutbox_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PauseButton.Click
+    Private Sub ExportOutbox_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportOutboxButton.Click
         If _outbox.Count = 0 Then
             MessageBox.Show(Me, "The outbox is empty.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
@@ -264,12 +264,12 @@ Partial Public Class MainForm2
     End Sub
 
 
-    Private Sub SaveState_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ConfirmButton.Click, FileMenuItem.Click
+    Private Sub SaveState_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveNowButton.Click, SaveStateMenuItem.Click
         SaveState()
         AppendLog("State saved to disk.")
     End Sub
 
-    Private Sub ReloadState_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CancelButton.Click, OpenStateMenuItem.Click
+    Private Sub ReloadState_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReloadButton.Click, OpenStateMenuItem.Click
         ' Without an existing file there is nothing to load, and the current in-memory state is
         ' kept.
         If Not File.Exists(_stateFilePath) Then
@@ -292,7 +292,7 @@ Partial Public Class MainForm2
         AppendLog("State reloaded from disk.")
     End Sub
 
-    Private Sub ExportJournal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveStateMenuItem.Click
+    Private Sub ExportJournal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportJournalMenuItem.Click
         ' An empty journal shows a notice instead of writing an empty file.
         If Journal.Count = 0 Then
             MessageBox.Show(Me, "The activity journal is empty.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -310,7 +310,7 @@ Partial Public Class MainForm2
         AppendLog("Activity journal exported.")
     End Sub
 
-    Private Sub Exit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ResetDemoMenuItem.Click
+    Private Sub Exit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitMenuItem.Click
         Close()
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class MainForm2
     End Sub
 
 
-    Private Sub EraseAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BrowseButton.Click, ExportMenuItem.Click
+    Private Sub EraseAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles WipeDataButton.Click, ClearFamilyMenuItem.Click
         Dim answer As DialogResult = MessageBox.Show(Me, "This erases the recipient, schedule, relatives, check-ins, outbox and journal from this computer. Continue?", "MedRelay", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         If answer <> DialogResult.Yes Then Return
 
@@ -355,16 +355,16 @@ Partial Public Class MainForm2
         SaveState()
     End Sub
 
-    Private Sub ShowPlan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ResumeButton.Click
+    Private Sub ShowPlan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ManagePlanButton.Click
         MessageBox.Show(Me, "MedRelay Family - $12/month" & vbCrLf & vbCrLf & "- Covers one care recipient" & vbCrLf & "- Unlimited relatives on the escalation chain" & vbCrLf & "- Fixed daily schedule with confirmation check-ins" & vbCrLf & "- Rule-based missed-dose escalation" & vbCrLf & vbCrLf & "Demo build: billing is not wired to a payment service.", "MedRelay Plan", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
 
-    Private Sub ShowAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpMenuItem.Click
+    Private Sub ShowAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutMenuItem.Click
         MessageBox.Show(Me, "MedRelay 1.0 - family medication check-in coordinator." & vbCrLf & vbCrLf & "Families set a fixed schedule for an elderly parent and receive confirmation check-ins when doses are marked taken. Missed check-ins trigger a rule-based chain that texts the next relative until someone responds." & vbCrLf & vbCrLf & "MedRelay is pure logistics. It gives no medical advice whatsoever.", "About MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub ShowLogistics_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutMenuItem.Click
+    Private Sub ShowLogistics_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NoticeMenuItem.Click
         MessageBox.Show(Me, "LOGISTICS ONLY" & vbCrLf & vbCrLf & "MedRelay does not provide medical advice, diagnosis, dosage guidance or treatment recommendations. It never tells anyone what to take. Never change medication based on this app. In an emergency, contact local emergency services immediately." & vbCrLf & vbCrLf & "SMS delivery in this build is simulated in the Text Outbox tab.", "Logistics-Only Notice", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 

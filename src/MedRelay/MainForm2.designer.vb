@@ -8,17 +8,17 @@ Partial Class MainForm2
         Me.HelpToolTip = New System.Windows.Forms.ToolTip()
         Me.MainMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.FileMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OpenStateMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveStateMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenStateMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExportJournalMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FileMenuSeparator = New System.Windows.Forms.ToolStripSeparator()
-        Me.ResetDemoMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LoadSampleMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ClearFamilyMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NoticeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MainStatusStrip = New System.Windows.Forms.StatusStrip()
         Me.StatusMessageLabel = New System.Windows.Forms.ToolStripStatusLabel()
         Me.StatusCountLabel = New System.Windows.Forms.ToolStripStatusLabel()
@@ -35,7 +35,7 @@ Partial Class MainForm2
         Me.DoseNameBox = New System.Windows.Forms.TextBox()
         Me.DoseTimeLabel = New System.Windows.Forms.Label()
         Me.DoseTimeBox = New System.Windows.Forms.TextBox()
-        Me.AddRelativeButton = New System.Windows.Forms.Button()
+        Me.SaveRecipientButton = New System.Windows.Forms.Button()
         Me.RecipientLabel = New System.Windows.Forms.Label()
         Me.RecipientNameLabel = New System.Windows.Forms.Label()
         Me.RecipientGroup = New System.Windows.Forms.GroupBox()
@@ -47,9 +47,9 @@ Partial Class MainForm2
         Me.DoseHourInput = New System.Windows.Forms.NumericUpDown()
         Me.RepeatLabel = New System.Windows.Forms.Label()
         Me.DoseMinuteInput = New System.Windows.Forms.NumericUpDown()
-        Me.RemoveRelativeButton = New System.Windows.Forms.Button()
-        Me.MoveUpButton = New System.Windows.Forms.Button()
-        Me.MoveDownButton = New System.Windows.Forms.Button()
+        Me.AddDoseButton = New System.Windows.Forms.Button()
+        Me.UpdateDoseButton = New System.Windows.Forms.Button()
+        Me.RemoveDoseButton = New System.Windows.Forms.Button()
         Me.RelativesGrid = New System.Windows.Forms.DataGridView()
         Me.ScheduleTimeColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ScheduleDoseColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -61,11 +61,11 @@ Partial Class MainForm2
         Me.RelativePhoneBox = New System.Windows.Forms.TextBox()
         Me.RelativeRoleLabel = New System.Windows.Forms.Label()
         Me.RelationshipBox = New System.Windows.Forms.ComboBox()
-        Me.SaveCarePlanButton = New System.Windows.Forms.Button()
-        Me.AddPatientButton = New System.Windows.Forms.Button()
-        Me.RemovePatientButton = New System.Windows.Forms.Button()
-        Me.MarkTakenButton = New System.Windows.Forms.Button()
-        Me.ClearLogButton = New System.Windows.Forms.Button()
+        Me.AddRelativeButton = New System.Windows.Forms.Button()
+        Me.UpdateRelativeButton = New System.Windows.Forms.Button()
+        Me.RemoveRelativeButton = New System.Windows.Forms.Button()
+        Me.MoveUpButton = New System.Windows.Forms.Button()
+        Me.MoveDownButton = New System.Windows.Forms.Button()
         Me.PatientsGrid = New System.Windows.Forms.DataGridView()
         Me.RelativeNameColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.RelativePhoneColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -80,7 +80,7 @@ Partial Class MainForm2
         Me.MaxMissedPicker = New System.Windows.Forms.NumericUpDown()
         Me.DemoPaceCheck = New System.Windows.Forms.CheckBox()
         Me.AutoSkipCheckBox = New System.Windows.Forms.CheckBox()
-        Me.ResetScheduleButton = New System.Windows.Forms.Button()
+        Me.ApplyRulesButton = New System.Windows.Forms.Button()
         Me.CheckInLabel = New System.Windows.Forms.Label()
         Me.CheckInNoteLabel = New System.Windows.Forms.Label()
         Me.CheckInGrid = New System.Windows.Forms.DataGridView()
@@ -91,10 +91,10 @@ Partial Class MainForm2
         Me.CheckInDoseColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CheckInActionColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CheckInPanel = New System.Windows.Forms.Panel()
-        Me.SendTestTextButton = New System.Windows.Forms.Button()
+        Me.MarkTakenButton = New System.Windows.Forms.Button()
         Me.SimulateReplyButton = New System.Windows.Forms.Button()
-        Me.ShowLogButton = New System.Windows.Forms.Button()
-        Me.ExportCsvButton = New System.Windows.Forms.Button()
+        Me.SkipDoseButton = New System.Windows.Forms.Button()
+        Me.RebuildPlanButton = New System.Windows.Forms.Button()
         Me.SelectionHintLabel = New System.Windows.Forms.Label()
         Me.InboxGroup = New System.Windows.Forms.GroupBox()
         Me.InboxList = New System.Windows.Forms.ListBox()
@@ -107,26 +107,26 @@ Partial Class MainForm2
         Me.OutboxSentColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.OutboxFilterLabel = New System.Windows.Forms.Label()
         Me.OutboxFilterBox = New System.Windows.Forms.TextBox()
-        Me.RunNowButton = New System.Windows.Forms.Button()
-        Me.PauseButton = New System.Windows.Forms.Button()
+        Me.ClearOutboxButton = New System.Windows.Forms.Button()
+        Me.ExportOutboxButton = New System.Windows.Forms.Button()
         Me.ManagePlanGroup = New System.Windows.Forms.GroupBox()
         Me.PlanNameLabel = New System.Windows.Forms.Label()
         Me.PlanStartLabel = New System.Windows.Forms.Label()
         Me.PlanEndLabel = New System.Windows.Forms.Label()
         Me.PlanStatusLabel = New System.Windows.Forms.Label()
-        Me.ResumeButton = New System.Windows.Forms.Button()
+        Me.ManagePlanButton = New System.Windows.Forms.Button()
         Me.PersistenceGroup = New System.Windows.Forms.GroupBox()
         Me.SavePathLabel = New System.Windows.Forms.Label()
-        Me.ConfirmButton = New System.Windows.Forms.Button()
-        Me.CancelButton = New System.Windows.Forms.Button()
-        Me.BrowseButton = New System.Windows.Forms.Button()
-        Me.DemoModeCheckBox = New System.Windows.Forms.CheckBox()
+        Me.SaveNowButton = New System.Windows.Forms.Button()
+        Me.ReloadButton = New System.Windows.Forms.Button()
+        Me.WipeDataButton = New System.Windows.Forms.Button()
+        Me.AutoSaveBox = New System.Windows.Forms.CheckBox()
         Me.QuietHoursGroup = New System.Windows.Forms.GroupBox()
         Me.QuietHoursCheckBox = New System.Windows.Forms.CheckBox()
         Me.QuietStartLabel = New System.Windows.Forms.Label()
-        Me.GraceMinutesUpDown = New System.Windows.Forms.NumericUpDown()
+        Me.QuietStartPick = New System.Windows.Forms.NumericUpDown()
         Me.QuietEndLabel = New System.Windows.Forms.Label()
-        Me.EscalationMinutesUpDown = New System.Windows.Forms.NumericUpDown()
+        Me.QuietEndPick = New System.Windows.Forms.NumericUpDown()
         Me.QuietNoteLabel = New System.Windows.Forms.Label()
         Me.QuietStatusLabel = New System.Windows.Forms.Label()
         Me.MainMenuStrip.SuspendLayout()
@@ -151,8 +151,8 @@ Partial Class MainForm2
         CType(Me.GraceInput, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SnoozePicker, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MaxMissedPicker, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.GraceMinutesUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.EscalationMinutesUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.QuietStartPick, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.QuietEndPick, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RelativesGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PatientsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CheckInGrid, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -173,38 +173,38 @@ Partial Class MainForm2
         '
         'FileMenuItem2
         '
-        Me.FileMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuItem, Me.OpenStateMenuItem, Me.SaveStateMenuItem, Me.FileMenuSeparator, Me.ResetDemoMenuItem})
+        Me.FileMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveStateMenuItem, Me.OpenStateMenuItem, Me.ExportJournalMenuItem, Me.FileMenuSeparator, Me.ExitMenuItem})
         Me.FileMenuItem2.Name = "fileMenu"
         Me.FileMenuItem2.Text = "&File"
         '
-        'FileMenuItem
+        'SaveStateMenuItem
         '
-        Me.FileMenuItem.Name = "saveStateMenuItem"
-        Me.FileMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
-        Me.FileMenuItem.Text = "&Save Now"
+        Me.SaveStateMenuItem.Name = "saveStateMenuItem"
+        Me.SaveStateMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.SaveStateMenuItem.Text = "&Save Now"
         '
         'OpenStateMenuItem
         '
         Me.OpenStateMenuItem.Name = "reloadStateMenuItem"
         Me.OpenStateMenuItem.Text = "&Reload From Disk"
         '
-        'SaveStateMenuItem
+        'ExportJournalMenuItem
         '
-        Me.SaveStateMenuItem.Name = "exportJournalMenuItem"
-        Me.SaveStateMenuItem.Text = "Export Activity &Journal..."
+        Me.ExportJournalMenuItem.Name = "exportJournalMenuItem"
+        Me.ExportJournalMenuItem.Text = "Export Activity &Journal..."
         '
         'FileMenuSeparator
         '
         Me.FileMenuSeparator.Name = "fileMenuSplitLine"
         '
-        'ResetDemoMenuItem
+        'ExitMenuItem
         '
-        Me.ResetDemoMenuItem.Name = "exitMenuItem"
-        Me.ResetDemoMenuItem.Text = "E&xit"
+        Me.ExitMenuItem.Name = "exitMenuItem"
+        Me.ExitMenuItem.Text = "E&xit"
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LoadSampleMenuItem, Me.ExportMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LoadSampleMenuItem, Me.ClearFamilyMenuItem})
         Me.ToolsMenuItem.Name = "familyMenu"
         Me.ToolsMenuItem.Text = "F&amily"
         '
@@ -213,26 +213,26 @@ Partial Class MainForm2
         Me.LoadSampleMenuItem.Name = "loadSampleMenuItem"
         Me.LoadSampleMenuItem.Text = "&Load Sample Family..."
         '
-        'ExportMenuItem
+        'ClearFamilyMenuItem
         '
-        Me.ExportMenuItem.Name = "clearFamilyMenuItem"
-        Me.ExportMenuItem.Text = "&Clear All Data..."
+        Me.ClearFamilyMenuItem.Name = "clearFamilyMenuItem"
+        Me.ClearFamilyMenuItem.Text = "&Clear All Data..."
         '
         'HelpMenuItem2
         '
-        Me.HelpMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpMenuItem, Me.AboutMenuItem})
+        Me.HelpMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AboutMenuItem, Me.NoticeMenuItem})
         Me.HelpMenuItem2.Name = "helpMenu"
         Me.HelpMenuItem2.Text = "&Help"
         '
-        'HelpMenuItem
-        '
-        Me.HelpMenuItem.Name = "aboutMenuItem"
-        Me.HelpMenuItem.Text = "&About MedRelay"
-        '
         'AboutMenuItem
         '
-        Me.AboutMenuItem.Name = "noticeMenuItem"
-        Me.AboutMenuItem.Text = "&Logistics-Only Notice"
+        Me.AboutMenuItem.Name = "aboutMenuItem"
+        Me.AboutMenuItem.Text = "&About MedRelay"
+        '
+        'NoticeMenuItem
+        '
+        Me.NoticeMenuItem.Name = "noticeMenuItem"
+        Me.NoticeMenuItem.Text = "&Logistics-Only Notice"
         '
         'MainStatusStrip
         '
@@ -321,8 +321,8 @@ Partial Class MainForm2
         Me.OutboxPage.Controls.Add(Me.DueTodayGrid)
         Me.OutboxPage.Controls.Add(Me.OutboxFilterLabel)
         Me.OutboxPage.Controls.Add(Me.OutboxFilterBox)
-        Me.OutboxPage.Controls.Add(Me.RunNowButton)
-        Me.OutboxPage.Controls.Add(Me.PauseButton)
+        Me.OutboxPage.Controls.Add(Me.ClearOutboxButton)
+        Me.OutboxPage.Controls.Add(Me.ExportOutboxButton)
         Me.OutboxPage.Location = New System.Drawing.Point(4, 24)
         Me.OutboxPage.Name = "outboxPage"
         Me.OutboxPage.Size = New System.Drawing.Size(1176, 667)
@@ -349,7 +349,7 @@ Partial Class MainForm2
         Me.CareRecipientGroup.Controls.Add(Me.DoseNameBox)
         Me.CareRecipientGroup.Controls.Add(Me.DoseTimeLabel)
         Me.CareRecipientGroup.Controls.Add(Me.DoseTimeBox)
-        Me.CareRecipientGroup.Controls.Add(Me.AddRelativeButton)
+        Me.CareRecipientGroup.Controls.Add(Me.SaveRecipientButton)
         Me.CareRecipientGroup.Controls.Add(Me.RecipientLabel)
         Me.CareRecipientGroup.Location = New System.Drawing.Point(12, 10)
         Me.CareRecipientGroup.Name = "recipientGroup"
@@ -388,14 +388,14 @@ Partial Class MainForm2
         Me.DoseTimeBox.Size = New System.Drawing.Size(430, 52)
         Me.DoseTimeBox.TabIndex = 3
         '
-        'AddRelativeButton
+        'SaveRecipientButton
         '
-        Me.AddRelativeButton.Location = New System.Drawing.Point(444, 24)
-        Me.AddRelativeButton.Name = "saveRecipientButton"
-        Me.AddRelativeButton.Size = New System.Drawing.Size(96, 30)
-        Me.AddRelativeButton.TabIndex = 2
-        Me.AddRelativeButton.Text = "Save Recipient"
-        Me.AddRelativeButton.UseVisualStyleBackColor = True
+        Me.SaveRecipientButton.Location = New System.Drawing.Point(444, 24)
+        Me.SaveRecipientButton.Name = "saveRecipientButton"
+        Me.SaveRecipientButton.Size = New System.Drawing.Size(96, 30)
+        Me.SaveRecipientButton.TabIndex = 2
+        Me.SaveRecipientButton.Text = "Save Recipient"
+        Me.SaveRecipientButton.UseVisualStyleBackColor = True
         '
         'RecipientLabel
         '
@@ -431,9 +431,9 @@ Partial Class MainForm2
         Me.RecipientGroup.Controls.Add(Me.DoseHourInput)
         Me.RecipientGroup.Controls.Add(Me.RepeatLabel)
         Me.RecipientGroup.Controls.Add(Me.DoseMinuteInput)
-        Me.RecipientGroup.Controls.Add(Me.RemoveRelativeButton)
-        Me.RecipientGroup.Controls.Add(Me.MoveUpButton)
-        Me.RecipientGroup.Controls.Add(Me.MoveDownButton)
+        Me.RecipientGroup.Controls.Add(Me.AddDoseButton)
+        Me.RecipientGroup.Controls.Add(Me.UpdateDoseButton)
+        Me.RecipientGroup.Controls.Add(Me.RemoveDoseButton)
         Me.RecipientGroup.Controls.Add(Me.RelativesGrid)
         Me.RecipientGroup.Location = New System.Drawing.Point(12, 170)
         Me.RecipientGroup.Name = "doseGroup"
@@ -501,32 +501,32 @@ Partial Class MainForm2
         Me.DoseMinuteInput.Size = New System.Drawing.Size(60, 23)
         Me.DoseMinuteInput.TabIndex = 7
         '
-        'RemoveRelativeButton
+        'AddDoseButton
         '
-        Me.RemoveRelativeButton.Location = New System.Drawing.Point(16, 64)
-        Me.RemoveRelativeButton.Name = "addDoseButton"
-        Me.RemoveRelativeButton.Size = New System.Drawing.Size(150, 30)
-        Me.RemoveRelativeButton.TabIndex = 8
-        Me.RemoveRelativeButton.Text = "Add To Schedule"
-        Me.RemoveRelativeButton.UseVisualStyleBackColor = True
+        Me.AddDoseButton.Location = New System.Drawing.Point(16, 64)
+        Me.AddDoseButton.Name = "addDoseButton"
+        Me.AddDoseButton.Size = New System.Drawing.Size(150, 30)
+        Me.AddDoseButton.TabIndex = 8
+        Me.AddDoseButton.Text = "Add To Schedule"
+        Me.AddDoseButton.UseVisualStyleBackColor = True
         '
-        'MoveUpButton
+        'UpdateDoseButton
         '
-        Me.MoveUpButton.Location = New System.Drawing.Point(176, 64)
-        Me.MoveUpButton.Name = "updateDoseButton"
-        Me.MoveUpButton.Size = New System.Drawing.Size(150, 30)
-        Me.MoveUpButton.TabIndex = 9
-        Me.MoveUpButton.Text = "Update Selected"
-        Me.MoveUpButton.UseVisualStyleBackColor = True
+        Me.UpdateDoseButton.Location = New System.Drawing.Point(176, 64)
+        Me.UpdateDoseButton.Name = "updateDoseButton"
+        Me.UpdateDoseButton.Size = New System.Drawing.Size(150, 30)
+        Me.UpdateDoseButton.TabIndex = 9
+        Me.UpdateDoseButton.Text = "Update Selected"
+        Me.UpdateDoseButton.UseVisualStyleBackColor = True
         '
-        'MoveDownButton
+        'RemoveDoseButton
         '
-        Me.MoveDownButton.Location = New System.Drawing.Point(336, 64)
-        Me.MoveDownButton.Name = "removeDoseButton"
-        Me.MoveDownButton.Size = New System.Drawing.Size(150, 30)
-        Me.MoveDownButton.TabIndex = 10
-        Me.MoveDownButton.Text = "Remove Selected"
-        Me.MoveDownButton.UseVisualStyleBackColor = True
+        Me.RemoveDoseButton.Location = New System.Drawing.Point(336, 64)
+        Me.RemoveDoseButton.Name = "removeDoseButton"
+        Me.RemoveDoseButton.Size = New System.Drawing.Size(150, 30)
+        Me.RemoveDoseButton.TabIndex = 10
+        Me.RemoveDoseButton.Text = "Remove Selected"
+        Me.RemoveDoseButton.UseVisualStyleBackColor = True
         '
         'RelativesGrid
         '
@@ -586,11 +586,11 @@ Partial Class MainForm2
         Me.RelativeDetailsGroup.Controls.Add(Me.RelativePhoneBox)
         Me.RelativeDetailsGroup.Controls.Add(Me.RelativeRoleLabel)
         Me.RelativeDetailsGroup.Controls.Add(Me.RelationshipBox)
-        Me.RelativeDetailsGroup.Controls.Add(Me.SaveCarePlanButton)
-        Me.RelativeDetailsGroup.Controls.Add(Me.AddPatientButton)
-        Me.RelativeDetailsGroup.Controls.Add(Me.RemovePatientButton)
-        Me.RelativeDetailsGroup.Controls.Add(Me.MarkTakenButton)
-        Me.RelativeDetailsGroup.Controls.Add(Me.ClearLogButton)
+        Me.RelativeDetailsGroup.Controls.Add(Me.AddRelativeButton)
+        Me.RelativeDetailsGroup.Controls.Add(Me.UpdateRelativeButton)
+        Me.RelativeDetailsGroup.Controls.Add(Me.RemoveRelativeButton)
+        Me.RelativeDetailsGroup.Controls.Add(Me.MoveUpButton)
+        Me.RelativeDetailsGroup.Controls.Add(Me.MoveDownButton)
         Me.RelativeDetailsGroup.Controls.Add(Me.PatientsGrid)
         Me.RelativeDetailsGroup.Location = New System.Drawing.Point(12, 10)
         Me.RelativeDetailsGroup.Name = "relativeGroup"
@@ -643,50 +643,50 @@ Partial Class MainForm2
         Me.RelationshipBox.Size = New System.Drawing.Size(220, 23)
         Me.RelationshipBox.TabIndex = 5
         '
-        'SaveCarePlanButton
+        'AddRelativeButton
         '
-        Me.SaveCarePlanButton.Location = New System.Drawing.Point(360, 62)
-        Me.SaveCarePlanButton.Name = "addRelativeButton"
-        Me.SaveCarePlanButton.Size = New System.Drawing.Size(100, 28)
-        Me.SaveCarePlanButton.TabIndex = 6
-        Me.SaveCarePlanButton.Text = "Add"
-        Me.SaveCarePlanButton.UseVisualStyleBackColor = True
+        Me.AddRelativeButton.Location = New System.Drawing.Point(360, 62)
+        Me.AddRelativeButton.Name = "addRelativeButton"
+        Me.AddRelativeButton.Size = New System.Drawing.Size(100, 28)
+        Me.AddRelativeButton.TabIndex = 6
+        Me.AddRelativeButton.Text = "Add"
+        Me.AddRelativeButton.UseVisualStyleBackColor = True
         '
-        'AddPatientButton
+        'UpdateRelativeButton
         '
-        Me.AddPatientButton.Location = New System.Drawing.Point(466, 62)
-        Me.AddPatientButton.Name = "updateRelativeButton"
-        Me.AddPatientButton.Size = New System.Drawing.Size(100, 28)
-        Me.AddPatientButton.TabIndex = 7
-        Me.AddPatientButton.Text = "Update"
-        Me.AddPatientButton.UseVisualStyleBackColor = True
+        Me.UpdateRelativeButton.Location = New System.Drawing.Point(466, 62)
+        Me.UpdateRelativeButton.Name = "updateRelativeButton"
+        Me.UpdateRelativeButton.Size = New System.Drawing.Size(100, 28)
+        Me.UpdateRelativeButton.TabIndex = 7
+        Me.UpdateRelativeButton.Text = "Update"
+        Me.UpdateRelativeButton.UseVisualStyleBackColor = True
         '
-        'RemovePatientButton
+        'RemoveRelativeButton
         '
-        Me.RemovePatientButton.Location = New System.Drawing.Point(572, 62)
-        Me.RemovePatientButton.Name = "removeRelativeButton"
-        Me.RemovePatientButton.Size = New System.Drawing.Size(100, 28)
-        Me.RemovePatientButton.TabIndex = 8
-        Me.RemovePatientButton.Text = "Remove"
-        Me.RemovePatientButton.UseVisualStyleBackColor = True
+        Me.RemoveRelativeButton.Location = New System.Drawing.Point(572, 62)
+        Me.RemoveRelativeButton.Name = "removeRelativeButton"
+        Me.RemoveRelativeButton.Size = New System.Drawing.Size(100, 28)
+        Me.RemoveRelativeButton.TabIndex = 8
+        Me.RemoveRelativeButton.Text = "Remove"
+        Me.RemoveRelativeButton.UseVisualStyleBackColor = True
         '
-        'MarkTakenButton
+        'MoveUpButton
         '
-        Me.MarkTakenButton.Location = New System.Drawing.Point(16, 102)
-        Me.MarkTakenButton.Name = "moveUpButton"
-        Me.MarkTakenButton.Size = New System.Drawing.Size(110, 28)
-        Me.MarkTakenButton.TabIndex = 9
-        Me.MarkTakenButton.Text = "Move Up"
-        Me.MarkTakenButton.UseVisualStyleBackColor = True
+        Me.MoveUpButton.Location = New System.Drawing.Point(16, 102)
+        Me.MoveUpButton.Name = "moveUpButton"
+        Me.MoveUpButton.Size = New System.Drawing.Size(110, 28)
+        Me.MoveUpButton.TabIndex = 9
+        Me.MoveUpButton.Text = "Move Up"
+        Me.MoveUpButton.UseVisualStyleBackColor = True
         '
-        'ClearLogButton
+        'MoveDownButton
         '
-        Me.ClearLogButton.Location = New System.Drawing.Point(132, 102)
-        Me.ClearLogButton.Name = "moveDownButton"
-        Me.ClearLogButton.Size = New System.Drawing.Size(110, 28)
-        Me.ClearLogButton.TabIndex = 10
-        Me.ClearLogButton.Text = "Move Down"
-        Me.ClearLogButton.UseVisualStyleBackColor = True
+        Me.MoveDownButton.Location = New System.Drawing.Point(132, 102)
+        Me.MoveDownButton.Name = "moveDownButton"
+        Me.MoveDownButton.Size = New System.Drawing.Size(110, 28)
+        Me.MoveDownButton.TabIndex = 10
+        Me.MoveDownButton.Text = "Move Down"
+        Me.MoveDownButton.UseVisualStyleBackColor = True
         '
         'PatientsGrid
         '
@@ -757,7 +757,7 @@ Partial Class MainForm2
         Me.RulesGroup.Controls.Add(Me.MaxMissedPicker)
         Me.RulesGroup.Controls.Add(Me.DemoPaceCheck)
         Me.RulesGroup.Controls.Add(Me.AutoSkipCheckBox)
-        Me.RulesGroup.Controls.Add(Me.ResetScheduleButton)
+        Me.RulesGroup.Controls.Add(Me.ApplyRulesButton)
         Me.RulesGroup.Controls.Add(Me.CheckInLabel)
         Me.RulesGroup.Location = New System.Drawing.Point(724, 10)
         Me.RulesGroup.Name = "escalationRuleGroup"
@@ -836,14 +836,14 @@ Partial Class MainForm2
         Me.AutoSkipCheckBox.Text = "Text all relatives when a dose is confirmed"
         Me.AutoSkipCheckBox.UseVisualStyleBackColor = True
         '
-        'ResetScheduleButton
+        'ApplyRulesButton
         '
-        Me.ResetScheduleButton.Location = New System.Drawing.Point(16, 202)
-        Me.ResetScheduleButton.Name = "applyRulesButton"
-        Me.ResetScheduleButton.Size = New System.Drawing.Size(140, 30)
-        Me.ResetScheduleButton.TabIndex = 8
-        Me.ResetScheduleButton.Text = "Apply Rules"
-        Me.ResetScheduleButton.UseVisualStyleBackColor = True
+        Me.ApplyRulesButton.Location = New System.Drawing.Point(16, 202)
+        Me.ApplyRulesButton.Name = "applyRulesButton"
+        Me.ApplyRulesButton.Size = New System.Drawing.Size(140, 30)
+        Me.ApplyRulesButton.TabIndex = 8
+        Me.ApplyRulesButton.Text = "Apply Rules"
+        Me.ApplyRulesButton.UseVisualStyleBackColor = True
         '
         'CheckInLabel
         '
@@ -946,24 +946,24 @@ Partial Class MainForm2
         '
         Me.CheckInPanel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.CheckInPanel.Controls.Add(Me.SendTestTextButton)
+        Me.CheckInPanel.Controls.Add(Me.MarkTakenButton)
         Me.CheckInPanel.Controls.Add(Me.SimulateReplyButton)
-        Me.CheckInPanel.Controls.Add(Me.ShowLogButton)
-        Me.CheckInPanel.Controls.Add(Me.ExportCsvButton)
+        Me.CheckInPanel.Controls.Add(Me.SkipDoseButton)
+        Me.CheckInPanel.Controls.Add(Me.RebuildPlanButton)
         Me.CheckInPanel.Controls.Add(Me.SelectionHintLabel)
         Me.CheckInPanel.Location = New System.Drawing.Point(12, 348)
         Me.CheckInPanel.Name = "checkInActionPanel"
         Me.CheckInPanel.Size = New System.Drawing.Size(1150, 44)
         Me.CheckInPanel.TabIndex = 1
         '
-        'SendTestTextButton
+        'MarkTakenButton
         '
-        Me.SendTestTextButton.Location = New System.Drawing.Point(0, 8)
-        Me.SendTestTextButton.Name = "markTakenButton"
-        Me.SendTestTextButton.Size = New System.Drawing.Size(210, 30)
-        Me.SendTestTextButton.TabIndex = 0
-        Me.SendTestTextButton.Text = "Mark Selected Dose Taken"
-        Me.SendTestTextButton.UseVisualStyleBackColor = True
+        Me.MarkTakenButton.Location = New System.Drawing.Point(0, 8)
+        Me.MarkTakenButton.Name = "markTakenButton"
+        Me.MarkTakenButton.Size = New System.Drawing.Size(210, 30)
+        Me.MarkTakenButton.TabIndex = 0
+        Me.MarkTakenButton.Text = "Mark Selected Dose Taken"
+        Me.MarkTakenButton.UseVisualStyleBackColor = True
         '
         'SimulateReplyButton
         '
@@ -974,23 +974,23 @@ Partial Class MainForm2
         Me.SimulateReplyButton.Text = "Simulate Relative Reply (TAKEN)"
         Me.SimulateReplyButton.UseVisualStyleBackColor = True
         '
-        'ShowLogButton
+        'SkipDoseButton
         '
-        Me.ShowLogButton.Location = New System.Drawing.Point(460, 8)
-        Me.ShowLogButton.Name = "skipDoseButton"
-        Me.ShowLogButton.Size = New System.Drawing.Size(150, 30)
-        Me.ShowLogButton.TabIndex = 2
-        Me.ShowLogButton.Text = "Skip Selected Dose"
-        Me.ShowLogButton.UseVisualStyleBackColor = True
+        Me.SkipDoseButton.Location = New System.Drawing.Point(460, 8)
+        Me.SkipDoseButton.Name = "skipDoseButton"
+        Me.SkipDoseButton.Size = New System.Drawing.Size(150, 30)
+        Me.SkipDoseButton.TabIndex = 2
+        Me.SkipDoseButton.Text = "Skip Selected Dose"
+        Me.SkipDoseButton.UseVisualStyleBackColor = True
         '
-        'ExportCsvButton
+        'RebuildPlanButton
         '
-        Me.ExportCsvButton.Location = New System.Drawing.Point(620, 8)
-        Me.ExportCsvButton.Name = "rebuildPlanButton"
-        Me.ExportCsvButton.Size = New System.Drawing.Size(200, 30)
-        Me.ExportCsvButton.TabIndex = 3
-        Me.ExportCsvButton.Text = "Rebuild Today From Schedule"
-        Me.ExportCsvButton.UseVisualStyleBackColor = True
+        Me.RebuildPlanButton.Location = New System.Drawing.Point(620, 8)
+        Me.RebuildPlanButton.Name = "rebuildPlanButton"
+        Me.RebuildPlanButton.Size = New System.Drawing.Size(200, 30)
+        Me.RebuildPlanButton.TabIndex = 3
+        Me.RebuildPlanButton.Text = "Rebuild Today From Schedule"
+        Me.RebuildPlanButton.UseVisualStyleBackColor = True
         '
         'SelectionHintLabel
         '
@@ -1124,25 +1124,25 @@ Partial Class MainForm2
         Me.OutboxFilterBox.Size = New System.Drawing.Size(1150, 120)
         Me.OutboxFilterBox.TabIndex = 3
         '
-        'RunNowButton
+        'ClearOutboxButton
         '
-        Me.RunNowButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.RunNowButton.Location = New System.Drawing.Point(12, 544)
-        Me.RunNowButton.Name = "clearOutboxButton"
-        Me.RunNowButton.Size = New System.Drawing.Size(150, 30)
-        Me.RunNowButton.TabIndex = 4
-        Me.RunNowButton.Text = "Clear Outbox"
-        Me.RunNowButton.UseVisualStyleBackColor = True
+        Me.ClearOutboxButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ClearOutboxButton.Location = New System.Drawing.Point(12, 544)
+        Me.ClearOutboxButton.Name = "clearOutboxButton"
+        Me.ClearOutboxButton.Size = New System.Drawing.Size(150, 30)
+        Me.ClearOutboxButton.TabIndex = 4
+        Me.ClearOutboxButton.Text = "Clear Outbox"
+        Me.ClearOutboxButton.UseVisualStyleBackColor = True
         '
-        'PauseButton
+        'ExportOutboxButton
         '
-        Me.PauseButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.PauseButton.Location = New System.Drawing.Point(172, 544)
-        Me.PauseButton.Name = "exportOutboxButton"
-        Me.PauseButton.Size = New System.Drawing.Size(170, 30)
-        Me.PauseButton.TabIndex = 5
-        Me.PauseButton.Text = "Export Outbox..."
-        Me.PauseButton.UseVisualStyleBackColor = True
+        Me.ExportOutboxButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ExportOutboxButton.Location = New System.Drawing.Point(172, 544)
+        Me.ExportOutboxButton.Name = "exportOutboxButton"
+        Me.ExportOutboxButton.Size = New System.Drawing.Size(170, 30)
+        Me.ExportOutboxButton.TabIndex = 5
+        Me.ExportOutboxButton.Text = "Export Outbox..."
+        Me.ExportOutboxButton.UseVisualStyleBackColor = True
         '
         'ManagePlanGroup
         '
@@ -1150,7 +1150,7 @@ Partial Class MainForm2
         Me.ManagePlanGroup.Controls.Add(Me.PlanStartLabel)
         Me.ManagePlanGroup.Controls.Add(Me.PlanEndLabel)
         Me.ManagePlanGroup.Controls.Add(Me.PlanStatusLabel)
-        Me.ManagePlanGroup.Controls.Add(Me.ResumeButton)
+        Me.ManagePlanGroup.Controls.Add(Me.ManagePlanButton)
         Me.ManagePlanGroup.Location = New System.Drawing.Point(12, 10)
         Me.ManagePlanGroup.Name = "planGroup"
         Me.ManagePlanGroup.Size = New System.Drawing.Size(560, 190)
@@ -1188,22 +1188,22 @@ Partial Class MainForm2
         Me.PlanStatusLabel.Name = "planRenewalValue"
         Me.PlanStatusLabel.Text = "Renews: -"
         '
-        'ResumeButton
+        'ManagePlanButton
         '
-        Me.ResumeButton.Location = New System.Drawing.Point(16, 142)
-        Me.ResumeButton.Name = "managePlanButton"
-        Me.ResumeButton.Size = New System.Drawing.Size(180, 30)
-        Me.ResumeButton.TabIndex = 4
-        Me.ResumeButton.Text = "Show Plan Details"
-        Me.ResumeButton.UseVisualStyleBackColor = True
+        Me.ManagePlanButton.Location = New System.Drawing.Point(16, 142)
+        Me.ManagePlanButton.Name = "managePlanButton"
+        Me.ManagePlanButton.Size = New System.Drawing.Size(180, 30)
+        Me.ManagePlanButton.TabIndex = 4
+        Me.ManagePlanButton.Text = "Show Plan Details"
+        Me.ManagePlanButton.UseVisualStyleBackColor = True
         '
         'PersistenceGroup
         '
         Me.PersistenceGroup.Controls.Add(Me.SavePathLabel)
-        Me.PersistenceGroup.Controls.Add(Me.ConfirmButton)
-        Me.PersistenceGroup.Controls.Add(Me.CancelButton)
-        Me.PersistenceGroup.Controls.Add(Me.BrowseButton)
-        Me.PersistenceGroup.Controls.Add(Me.DemoModeCheckBox)
+        Me.PersistenceGroup.Controls.Add(Me.SaveNowButton)
+        Me.PersistenceGroup.Controls.Add(Me.ReloadButton)
+        Me.PersistenceGroup.Controls.Add(Me.WipeDataButton)
+        Me.PersistenceGroup.Controls.Add(Me.AutoSaveBox)
         Me.PersistenceGroup.Location = New System.Drawing.Point(590, 10)
         Me.PersistenceGroup.Name = "dataGroup"
         Me.PersistenceGroup.Size = New System.Drawing.Size(572, 190)
@@ -1220,52 +1220,52 @@ Partial Class MainForm2
         Me.SavePathLabel.TabIndex = 0
         Me.SavePathLabel.Text = "State file: -"
         '
-        'ConfirmButton
+        'SaveNowButton
         '
-        Me.ConfirmButton.Location = New System.Drawing.Point(16, 70)
-        Me.ConfirmButton.Name = "saveNowButton"
-        Me.ConfirmButton.Size = New System.Drawing.Size(120, 30)
-        Me.ConfirmButton.TabIndex = 1
-        Me.ConfirmButton.Text = "Save Now"
-        Me.ConfirmButton.UseVisualStyleBackColor = True
+        Me.SaveNowButton.Location = New System.Drawing.Point(16, 70)
+        Me.SaveNowButton.Name = "saveNowButton"
+        Me.SaveNowButton.Size = New System.Drawing.Size(120, 30)
+        Me.SaveNowButton.TabIndex = 1
+        Me.SaveNowButton.Text = "Save Now"
+        Me.SaveNowButton.UseVisualStyleBackColor = True
         '
-        'CancelButton
+        'ReloadButton
         '
-        Me.CancelButton.Location = New System.Drawing.Point(146, 70)
-        Me.CancelButton.Name = "reloadButton"
-        Me.CancelButton.Size = New System.Drawing.Size(140, 30)
-        Me.CancelButton.TabIndex = 2
-        Me.CancelButton.Text = "Reload From Disk"
-        Me.CancelButton.UseVisualStyleBackColor = True
+        Me.ReloadButton.Location = New System.Drawing.Point(146, 70)
+        Me.ReloadButton.Name = "reloadButton"
+        Me.ReloadButton.Size = New System.Drawing.Size(140, 30)
+        Me.ReloadButton.TabIndex = 2
+        Me.ReloadButton.Text = "Reload From Disk"
+        Me.ReloadButton.UseVisualStyleBackColor = True
         '
-        'BrowseButton
+        'WipeDataButton
         '
-        Me.BrowseButton.Location = New System.Drawing.Point(296, 70)
-        Me.BrowseButton.Name = "wipeDataButton"
-        Me.BrowseButton.Size = New System.Drawing.Size(170, 30)
-        Me.BrowseButton.TabIndex = 3
-        Me.BrowseButton.Text = "Erase All Local Data..."
-        Me.BrowseButton.UseVisualStyleBackColor = True
+        Me.WipeDataButton.Location = New System.Drawing.Point(296, 70)
+        Me.WipeDataButton.Name = "wipeDataButton"
+        Me.WipeDataButton.Size = New System.Drawing.Size(170, 30)
+        Me.WipeDataButton.TabIndex = 3
+        Me.WipeDataButton.Text = "Erase All Local Data..."
+        Me.WipeDataButton.UseVisualStyleBackColor = True
         '
-        'DemoModeCheckBox
+        'AutoSaveBox
         '
-        Me.DemoModeCheckBox.AutoSize = True
-        Me.DemoModeCheckBox.Checked = True
-        Me.DemoModeCheckBox.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.DemoModeCheckBox.Location = New System.Drawing.Point(16, 116)
-        Me.DemoModeCheckBox.Name = "autoSaveBox"
-        Me.DemoModeCheckBox.Size = New System.Drawing.Size(220, 19)
-        Me.DemoModeCheckBox.TabIndex = 4
-        Me.DemoModeCheckBox.Text = "Auto-save after every change"
-        Me.DemoModeCheckBox.UseVisualStyleBackColor = True
+        Me.AutoSaveBox.AutoSize = True
+        Me.AutoSaveBox.Checked = True
+        Me.AutoSaveBox.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.AutoSaveBox.Location = New System.Drawing.Point(16, 116)
+        Me.AutoSaveBox.Name = "autoSaveBox"
+        Me.AutoSaveBox.Size = New System.Drawing.Size(220, 19)
+        Me.AutoSaveBox.TabIndex = 4
+        Me.AutoSaveBox.Text = "Auto-save after every change"
+        Me.AutoSaveBox.UseVisualStyleBackColor = True
         '
         'QuietHoursGroup
         '
         Me.QuietHoursGroup.Controls.Add(Me.QuietHoursCheckBox)
         Me.QuietHoursGroup.Controls.Add(Me.QuietStartLabel)
-        Me.QuietHoursGroup.Controls.Add(Me.GraceMinutesUpDown)
+        Me.QuietHoursGroup.Controls.Add(Me.QuietStartPick)
         Me.QuietHoursGroup.Controls.Add(Me.QuietEndLabel)
-        Me.QuietHoursGroup.Controls.Add(Me.EscalationMinutesUpDown)
+        Me.QuietHoursGroup.Controls.Add(Me.QuietEndPick)
         Me.QuietHoursGroup.Controls.Add(Me.QuietNoteLabel)
         Me.QuietHoursGroup.Location = New System.Drawing.Point(12, 214)
         Me.QuietHoursGroup.Name = "quietGroup"
@@ -1291,15 +1291,15 @@ Partial Class MainForm2
         Me.QuietStartLabel.Name = "quietStartLabel"
         Me.QuietStartLabel.Text = "Start hour (0-23)"
         '
-        'GraceMinutesUpDown
+        'QuietStartPick
         '
-        Me.GraceMinutesUpDown.Enabled = False
-        Me.GraceMinutesUpDown.Location = New System.Drawing.Point(150, 60)
-        Me.GraceMinutesUpDown.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
-        Me.GraceMinutesUpDown.Name = "quietStartPick"
-        Me.GraceMinutesUpDown.Size = New System.Drawing.Size(70, 23)
-        Me.GraceMinutesUpDown.TabIndex = 2
-        Me.GraceMinutesUpDown.Value = New Decimal(New Integer() {22, 0, 0, 0})
+        Me.QuietStartPick.Enabled = False
+        Me.QuietStartPick.Location = New System.Drawing.Point(150, 60)
+        Me.QuietStartPick.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
+        Me.QuietStartPick.Name = "quietStartPick"
+        Me.QuietStartPick.Size = New System.Drawing.Size(70, 23)
+        Me.QuietStartPick.TabIndex = 2
+        Me.QuietStartPick.Value = New Decimal(New Integer() {22, 0, 0, 0})
         '
         'QuietEndLabel
         '
@@ -1308,15 +1308,15 @@ Partial Class MainForm2
         Me.QuietEndLabel.Name = "quietEndLabel"
         Me.QuietEndLabel.Text = "End hour (0-23)"
         '
-        'EscalationMinutesUpDown
+        'QuietEndPick
         '
-        Me.EscalationMinutesUpDown.Enabled = False
-        Me.EscalationMinutesUpDown.Location = New System.Drawing.Point(360, 60)
-        Me.EscalationMinutesUpDown.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
-        Me.EscalationMinutesUpDown.Name = "quietEndPick"
-        Me.EscalationMinutesUpDown.Size = New System.Drawing.Size(70, 23)
-        Me.EscalationMinutesUpDown.TabIndex = 4
-        Me.EscalationMinutesUpDown.Value = New Decimal(New Integer() {7, 0, 0, 0})
+        Me.QuietEndPick.Enabled = False
+        Me.QuietEndPick.Location = New System.Drawing.Point(360, 60)
+        Me.QuietEndPick.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
+        Me.QuietEndPick.Name = "quietEndPick"
+        Me.QuietEndPick.Size = New System.Drawing.Size(70, 23)
+        Me.QuietEndPick.TabIndex = 4
+        Me.QuietEndPick.Value = New Decimal(New Integer() {7, 0, 0, 0})
         '
         'QuietNoteLabel
         '
@@ -1392,8 +1392,8 @@ Partial Class MainForm2
         CType(Me.GraceInput, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SnoozePicker, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MaxMissedPicker, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.GraceMinutesUpDown, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.EscalationMinutesUpDown, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.QuietStartPick, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.QuietEndPick, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RelativesGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PatientsGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CheckInGrid, System.ComponentModel.ISupportInitialize).EndInit()
