@@ -29,7 +29,6 @@ Partial Public Class MainForm2
 
     Public Sub New()
         InitializeComponent()
-        SelectedSlotLabel = SelectionHintLabel
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -58,7 +57,7 @@ Partial Public Class MainForm2
         ClockTimer.Interval = PollIntervalMs
         ClockTimer.Start()
     End Sub
-    Private Sub OnFormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub OnWindowClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' The timer is stopped first so that no tick changes state while it is being saved.
         ClockTimer.Stop()
         SaveState()
@@ -82,7 +81,7 @@ Partial Public Class MainForm2
                 ' Created holds the check-in's due time, so a pending check-in counts as missed
                 ' once the grace period has passed since then.
                 If currentTime >= checkIn.Created.Add(GetGracePeriod()) Then HandleMissedCheckIn(checkIn, currentTime)
-            ElseIf checkIn.Status = "Escalating" Then
+            ElseIf checkIn.Status = EscalatingStatus Then
                 ' Due is reset whenever a notice goes out, so the escalation interval is measured
                 ' from the last notice, not from the dose time.
                 If currentTime >= checkIn.Due.Add(GetEscalationInterval()) Then EscalateCheckIn(checkIn, currentTime)
@@ -147,7 +146,7 @@ Partial Public Class MainForm2
         End If
         ' Moving the check-in to Escalating takes it out of the pending branch, so the chain is
         ' started only once.
-        checkIn.Status = "Escalating"
+        checkIn.Status = EscalatingStatus
         ' Priority 0 and Level 1 match the arguments passed to BuildEscalationMessage for the
         ' first relative.
         checkIn.Priority = 0

@@ -10,10 +10,6 @@ Namespace MedRelay
 Partial Public Class MainForm2
     Inherits Form
 
-#Region "Simulation state and constants"
-
-#End Region
-
 #Region "Escalation engine"
 
     Private Sub EscalateCheckIn(ByVal checkIn As Ticket, ByVal notifyAt As DateTime)
@@ -45,7 +41,7 @@ Partial Public Class MainForm2
         ' ThirdLimit would begin. Priority and Due keep their last values for the frozen dose.
         If (checkIn.Level > Settings.ThirdLimit) Then
             ' the escalation gave up: warn all the relatives and freeze this dose
-            checkIn.Status = "Unresolved"
+            checkIn.Status = UnresolvedStatus
             For Each relative As TaggedItem In _contacts
                 QueueNotice(relative, "Unresolved notice", BuildUnresolvedMessage(checkIn))
             Next
@@ -162,7 +158,7 @@ Partial Public Class MainForm2
         End If
 
         ' Unlike the confirm button, a skipped dose cannot receive a simulated reply.
-        If (checkIn.Status = TakenStatus OrElse checkIn.Status = "Skipped") Then
+        If (checkIn.Status = TakenStatus OrElse checkIn.Status = SkippedStatus) Then
             MessageBox.Show(Me, "That dose is already settled.", "MedRelay", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
@@ -175,7 +171,7 @@ Partial Public Class MainForm2
         ' If an escalation is already sitting with contact #3, a real reply "TAKEN"
         ' from that person is what resolves it. Simulate exactly that.
         Dim contactIndex As Integer
-        If (checkIn.Status = "Escalating") Then
+        If (checkIn.Status = EscalatingStatus) Then
             ' Priority can exceed the current list if relatives were removed after the escalation
             ' went out. With Priority 4 and three relatives, the reply is credited to relative 3.
             contactIndex = Math.Min(checkIn.Priority, _contacts.Count - 1)
@@ -202,7 +198,7 @@ Partial Public Class MainForm2
             Return
         End If
 
-        checkIn.Status = "Skipped"
+        checkIn.Status = SkippedStatus
         checkIn.Notes = "Skipped by family"
         checkIn.Updated = DateTime.Now
         AppendLog("SKIPPED: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.Created) & ") was marked skipped by the family.")
@@ -225,7 +221,7 @@ Partial Public Class MainForm2
         SaveIfAutoEnabled()
     End Sub
 
-    Private Sub OnStateActionClicked(ByVal sender As Object, ByVal e As EventArgs) Handles CheckInGrid.SelectionChanged
+    Private Sub OnCheckInRowSelected(ByVal sender As Object, ByVal e As EventArgs) Handles CheckInGrid.SelectionChanged
         UpdateSelectedLabel()
     End Sub
 
@@ -255,7 +251,7 @@ Partial Public Class MainForm2
                 existing.Assignee = dose.Description
                 ' Only open doses follow a change to the schedule time. Taken, Skipped and
                 ' Unresolved rows keep the due time they were settled against.
-                If (existing.Status = PendingStatus OrElse existing.Status = "Escalating") Then
+                If (existing.Status = PendingStatus OrElse existing.Status = EscalatingStatus) Then
                     existing.Created = due
                 End If
             End If
@@ -263,7 +259,7 @@ Partial Public Class MainForm2
 
         ' drop the open rows of medications that were deleted from the schedule; settled rows
         ' stay as today's history
-        _checkIns.RemoveAll(AddressOf IsSlotActionable)
+        _checkIns.RemoveAll(AddressOf IsOpenSlotOfRemovedDose)
         _isDirty2 = True
     End Sub
 

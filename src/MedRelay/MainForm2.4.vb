@@ -6,10 +6,6 @@ Namespace MedRelay
 Partial Public Class MainForm2
     Inherits Form
 
-    ' --- Dose status constants ---
-
-    ' --- Data ---
-
     ' --- State persistence (XML file) ---
     Private Sub LoadState()
         Try
@@ -78,7 +74,7 @@ Partial Public Class MainForm2
                     ' Any status outside the five known values, including a missing attribute, is
                     ' read back as Pending.
                     If (slotStatus <> TakenStatus) AndAlso (slotStatus <> EscalatingStatus) AndAlso
-                   (slotStatus <> "Skipped") AndAlso (slotStatus <> "Unresolved") Then slotStatus = PendingStatus
+                   (slotStatus <> SkippedStatus) AndAlso (slotStatus <> UnresolvedStatus) Then slotStatus = PendingStatus
                     _checkIns.Add(New Ticket With {
                         .TicketNumber = ParseIntOrDefault(ReadAttributeText(slotElement, "id"), 0),
                         .RecordRef = ParseIntOrDefault(ReadAttributeText(slotElement, "medId"), 0),

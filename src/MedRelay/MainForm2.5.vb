@@ -4,9 +4,6 @@ Namespace MedRelay
 Partial Public Class MainForm2
     Inherits Form
 
-    Friend SelectedSlotLabel As Label
-
-
     Private Sub RefreshDoses()
         ' Set for the whole rebuild so selection events raised by Clear and Add are ignored. It is
         ' reset only after the last row is added.
@@ -54,13 +51,13 @@ Partial Public Class MainForm2
             Select Case slot.Status
                 Case TakenStatus
                     row.DefaultCellStyle.ForeColor = Color.FromArgb(24, 110, 44)
-                Case "Escalating"
+                Case EscalatingStatus
                     row.DefaultCellStyle.ForeColor = Color.FromArgb(196, 92, 12)
                     row.DefaultCellStyle.BackColor = Color.FromArgb(255, 244, 229)
-                Case "Unresolved"
+                Case UnresolvedStatus
                     row.DefaultCellStyle.ForeColor = Color.FromArgb(168, 32, 32)
                     row.DefaultCellStyle.BackColor = Color.FromArgb(253, 235, 235)
-                Case "Skipped"
+                Case SkippedStatus
                     row.DefaultCellStyle.ForeColor = Color.FromArgb(90, 100, 120)
                 Case Else
                     row.DefaultCellStyle.ForeColor = Color.FromArgb(60, 60, 60)
@@ -89,18 +86,18 @@ Partial Public Class MainForm2
 
     Private Function DescribeStatus(slot As Ticket) As String
         Select Case slot.Status
-            Case "Escalating"
+            Case EscalatingStatus
                 ' Without this check, indexing an empty chain would throw.
                 If _contacts.Count = 0 Then Return "Chain empty"
                 ' Priority is clamped to the last relative so a chain that has shrunk still shows
                 ' a name. For example, Priority 5 with 3 relatives shows "(3/3)".
                 Dim index As Integer = Math.Min(slot.Priority, _contacts.Count - 1)
                 Return String.Format(Globalization.CultureInfo.InvariantCulture, "Pass {0} -> {1} ({2}/{3})", slot.Level, _contacts(index).Title, index + 1, _contacts.Count)
-            Case "Unresolved"
+            Case UnresolvedStatus
                 Return "No response after " & Settings.ThirdLimit & " passes"
             Case TakenStatus
                 Return "Confirmed " & slot.Updated.ToString("HH:mm", Globalization.CultureInfo.InvariantCulture)
-            Case "Skipped"
+            Case SkippedStatus
                 Return "-"
             Case Else
                 If Date.Now > slot.Created Then Return "Overdue - waiting"
@@ -112,9 +109,9 @@ Partial Public Class MainForm2
     Private Sub UpdateSelectedLabel()
         Dim slot As Ticket = SelectedSlot()
         If slot Is Nothing Then
-            SelectedSlotLabel.Text = "Select a row to act on it."
+            SelectionHintLabel.Text = "Select a row to act on it."
         Else
-            SelectedSlotLabel.Text = "Selected: " & FormatHourMinute(slot.Created) & " " & slot.Owner & " - " & slot.Status
+            SelectionHintLabel.Text = "Selected: " & FormatHourMinute(slot.Created) & " " & slot.Owner & " - " & slot.Status
         End If
     End Sub
 
@@ -122,7 +119,7 @@ Partial Public Class MainForm2
     Private Sub UpdateNextDoseLabel(now As Date)
         ' Only the earliest Pending slot is reported. Escalating, Unresolved, Taken and Skipped
         ' slots count as settled for this label.
-        Dim nextSlot As Ticket = _checkIns.Where(Function(s) s.Status = "Pending").OrderBy(Function(s) s.Created).FirstOrDefault
+        Dim nextSlot As Ticket = _checkIns.Where(Function(s) s.Status = PendingStatus).OrderBy(Function(s) s.Created).FirstOrDefault
 
         If nextSlot Is Nothing Then
             StatusCountLabel.Text = "Today: all doses settled."
@@ -135,8 +132,8 @@ Partial Public Class MainForm2
 
 
     Private Sub UpdateChainLabel()
-        Dim activeCount As Integer = _checkIns.Where(Function(s) s.Status = "Escalating").Count()
-        Dim unresolvedCount As Integer = _checkIns.Where(Function(s) s.Status = "Unresolved").Count()
+        Dim activeCount As Integer = _checkIns.Where(Function(s) s.Status = EscalatingStatus).Count()
+        Dim unresolvedCount As Integer = _checkIns.Where(Function(s) s.Status = UnresolvedStatus).Count()
 
         If activeCount = 0 AndAlso unresolvedCount = 0 Then
             StatusStateLabel.Text = "Chain: idle"
@@ -368,8 +365,8 @@ Partial Public Class MainForm2
         MessageBox.Show(Me, "LOGISTICS ONLY" & vbCrLf & vbCrLf & "MedRelay does not provide medical advice, diagnosis, dosage guidance or treatment recommendations. It never tells anyone what to take. Never change medication based on this app. In an emergency, contact local emergency services immediately." & vbCrLf & vbCrLf & "SMS delivery in this build is simulated in the Text Outbox tab.", "Logistics-Only Notice", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
-    Private Function IsSlotActionable(slot As Ticket) As Boolean
-        Return _doses.All(Function(d) d.RecordId <> slot.RecordRef) AndAlso (slot.Status = PendingStatus OrElse slot.Status = "Escalating")
+    Private Function IsOpenSlotOfRemovedDose(slot As Ticket) As Boolean
+        Return _doses.All(Function(d) d.RecordId <> slot.RecordRef) AndAlso (slot.Status = PendingStatus OrElse slot.Status = EscalatingStatus)
     End Function
 
 End Class
