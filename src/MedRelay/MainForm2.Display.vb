@@ -40,9 +40,9 @@ Partial Public Class MainForm2
         _isDirty = True
         CheckInGrid.Rows.Clear()
 
-        For Each slot As Ticket In _checkIns.OrderBy(Function(s) s.Created)
+        For Each slot As Ticket In _checkIns.OrderBy(Function(s) s.DueAt)
             ' Empty notes are shown as "-" so the column never appears blank.
-            Dim rowIndex As Integer = CheckInGrid.Rows.Add(FormatHourMinute(slot.Created), slot.Owner, slot.Assignee, slot.Status, DescribeStatus(slot), If(slot.Notes = "", "-", slot.Notes))
+            Dim rowIndex As Integer = CheckInGrid.Rows.Add(FormatHourMinute(slot.DueAt), slot.Owner, slot.Assignee, slot.Status, DescribeStatus(slot), If(slot.Notes = "", "-", slot.Notes))
             Dim row As DataGridViewRow = CheckInGrid.Rows(rowIndex)
             row.Tag = slot.TicketNumber
 
@@ -100,7 +100,7 @@ Partial Public Class MainForm2
             Case SkippedStatus
                 Return "-"
             Case Else
-                If Date.Now > slot.Created Then Return "Overdue - waiting"
+                If Date.Now > slot.DueAt Then Return "Overdue - waiting"
                 Return "Waiting for due time"
         End Select
     End Function
@@ -111,7 +111,7 @@ Partial Public Class MainForm2
         If slot Is Nothing Then
             SelectionHintLabel.Text = "Select a row to act on it."
         Else
-            SelectionHintLabel.Text = "Selected: " & FormatHourMinute(slot.Created) & " " & slot.Owner & " - " & slot.Status
+            SelectionHintLabel.Text = "Selected: " & FormatHourMinute(slot.DueAt) & " " & slot.Owner & " - " & slot.Status
         End If
     End Sub
 
@@ -119,14 +119,14 @@ Partial Public Class MainForm2
     Private Sub UpdateNextDoseLabel(now As Date)
         ' Only the earliest Pending slot is reported. Escalating, Unresolved, Taken and Skipped
         ' slots count as settled for this label.
-        Dim nextSlot As Ticket = _checkIns.Where(Function(s) s.Status = PendingStatus).OrderBy(Function(s) s.Created).FirstOrDefault
+        Dim nextSlot As Ticket = _checkIns.Where(Function(s) s.Status = PendingStatus).OrderBy(Function(s) s.DueAt).FirstOrDefault
 
         If nextSlot Is Nothing Then
             StatusCountLabel.Text = "Today: all doses settled."
-        ElseIf now < nextSlot.Created Then
-            StatusCountLabel.Text = "Next: " & FormatHourMinute(nextSlot.Created) & " " & nextSlot.Owner & " (in " & FormatCountdown(nextSlot.Created - now) & ")"
+        ElseIf now < nextSlot.DueAt Then
+            StatusCountLabel.Text = "Next: " & FormatHourMinute(nextSlot.DueAt) & " " & nextSlot.Owner & " (in " & FormatCountdown(nextSlot.DueAt - now) & ")"
         Else
-            StatusCountLabel.Text = "Overdue: " & FormatHourMinute(nextSlot.Created) & " " & nextSlot.Owner & " - chain waiting"
+            StatusCountLabel.Text = "Overdue: " & FormatHourMinute(nextSlot.DueAt) & " " & nextSlot.Owner & " - chain waiting"
         End If
     End Sub
 

@@ -38,7 +38,7 @@ Partial Public Class MainForm2
         End If
 
         ' This is checked after the wrap, so the chain gives up as soon as a pass beyond
-        ' ThirdLimit would begin. Priority and Due keep their last values for the frozen dose.
+        ' ThirdLimit would begin. Priority and LastNotifiedAt keep their values for the frozen dose.
         If (checkIn.Level > Settings.ThirdLimit) Then
             ' the escalation gave up: warn all the relatives and freeze this dose
             checkIn.Status = UnresolvedStatus
@@ -48,7 +48,7 @@ Partial Public Class MainForm2
             AppendLog("UNRESOLVED: " & checkIn.Owner & " - no reply after " & CStr(Settings.ThirdLimit) & " full passes. Everyone was notified.")
         Else
             checkIn.Priority = nextIndex
-            checkIn.Due = notifyAt
+            checkIn.LastNotifiedAt = notifyAt
             Dim contact As TaggedItem = _contacts(nextIndex)
             QueueNotice(contact, "Escalation", BuildEscalationMessage(checkIn, nextIndex, checkIn.Level))
             AppendLog("Escalated " & checkIn.Owner & " to " & contact.Title & " (pass " & CStr(checkIn.Level) & ", contact " & CStr(nextIndex + 1) & "/" & CStr(_contacts.Count) & ").")
@@ -91,19 +91,19 @@ Partial Public Class MainForm2
         ' Contact positions are shown starting from 1.
         Return String.Format(CultureInfo.InvariantCulture, _
          "MedRelay check-in: {0} - {1} ({2}) was due at {3}. No confirmation yet. Reply TAKEN once someone verifies the dose. You are contact {4} of {5} (pass {6}). Logistics only - no medical advice.", _
-         GetRecipientName(), checkIn.Owner, checkIn.Assignee, FormatHourMinute(checkIn.Created), contactIndex + 1, _contacts.Count, pass)
+         GetRecipientName(), checkIn.Owner, checkIn.Assignee, FormatHourMinute(checkIn.DueAt), contactIndex + 1, _contacts.Count, pass)
     End Function
 
     Private Function BuildConfirmationMessage(ByVal checkIn As Ticket, ByVal confirmedBy As String) As String
         Return String.Format(CultureInfo.InvariantCulture, _
          "MedRelay: {0} - {1} ({2}, due {3}) was confirmed TAKEN at {4} by {5}. No action needed.", _
-         GetRecipientName(), checkIn.Owner, checkIn.Assignee, FormatHourMinute(checkIn.Created), checkIn.Updated.ToString("HH:mm", CultureInfo.InvariantCulture), confirmedBy)
+         GetRecipientName(), checkIn.Owner, checkIn.Assignee, FormatHourMinute(checkIn.DueAt), checkIn.Updated.ToString("HH:mm", CultureInfo.InvariantCulture), confirmedBy)
     End Function
 
     Private Function BuildUnresolvedMessage(ByVal checkIn As Ticket) As String
         Return String.Format(CultureInfo.InvariantCulture, _
          "MedRelay: {0} - {1} (due {2}) still has no check-in after {3} full chain passes. Please coordinate directly. This is a logistics alert, not medical advice.", _
-         GetRecipientName(), checkIn.Owner, FormatHourMinute(checkIn.Created), Settings.ThirdLimit)
+         GetRecipientName(), checkIn.Owner, FormatHourMinute(checkIn.DueAt), Settings.ThirdLimit)
     End Function
 
     Private Sub ConfirmCheckIn(ByVal checkIn As Ticket, ByVal confirmedBy As String)
@@ -123,7 +123,7 @@ Partial Public Class MainForm2
         ' This is set before the notices are built because BuildConfirmationMessage prints Updated
         ' as the confirmation time.
         checkIn.Updated = DateTime.Now
-        AppendLog("CONFIRMED: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.Created) & ") marked taken by " & confirmedBy & ".")
+        AppendLog("CONFIRMED: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.DueAt) & ") marked taken by " & confirmedBy & ".")
 
         If (Settings.IsEnabled) Then
             ' Only confirmation texts are held, and they are not queued later. Escalations go
@@ -201,7 +201,7 @@ Partial Public Class MainForm2
         checkIn.Status = SkippedStatus
         checkIn.Notes = "Skipped by family"
         checkIn.Updated = DateTime.Now
-        AppendLog("SKIPPED: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.Created) & ") was marked skipped by the family.")
+        AppendLog("SKIPPED: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.DueAt) & ") was marked skipped by the family.")
         _isDirty2 = True
         SaveIfAutoEnabled()
     End Sub
@@ -242,7 +242,7 @@ Partial Public Class MainForm2
                     .RecordRef = dose.RecordId, _
                     .Owner = dose.Name, _
                     .Assignee = dose.Description, _
-                    .Created = due, _
+                    .DueAt = due, _
                     .Status = PendingStatus})
                 _nextCheckInId += 1
             Else
@@ -252,7 +252,7 @@ Partial Public Class MainForm2
                 ' Only open doses follow a change to the schedule time. Taken, Skipped and
                 ' Unresolved rows keep the due time they were settled against.
                 If (existing.Status = PendingStatus OrElse existing.Status = EscalatingStatus) Then
-                    existing.Created = due
+                    existing.DueAt = due
                 End If
             End If
         Next
@@ -288,7 +288,7 @@ Partial Public Class MainForm2
 #Region "State persistence"
 
     Private Sub SaveIfAutoEnabled()
-        If (Settings.AutoScale) Then
+        If (Settings.AutoSave) Then
             SaveState()
         End If
     End Sub
@@ -313,10 +313,10 @@ Partial Public Class MainForm2
                     New XAttribute("passes", Settings.ThirdLimit), _
                     New XAttribute("demoPace", Settings.UseSmoothing), _
                     New XAttribute("broadcast", Settings.IsEnabled), _
-                    New XAttribute("quietOn", Settings.ShowGrid), _
-                    New XAttribute("quietStart", Settings.Spacing), _
-                    New XAttribute("quietEnd", Settings.Margin), _
-                    New XAttribute("autoSave", Settings.AutoScale)), _
+                    New XAttribute("quietOn", Settings.QuietHoursEnabled), _
+                    New XAttribute("quietStart", Settings.QuietStartHour), _
+                    New XAttribute("quietEnd", Settings.QuietEndHour), _
+                    New XAttribute("autoSave", Settings.AutoSave)), _
                 New XElement("schedule", _doses.Select(Function(dose) New XElement("dose", _
                     New XAttribute("id", dose.RecordId), _
                     New XAttribute("name", dose.Name), _
@@ -337,11 +337,11 @@ Partial Public Class MainForm2
                     New XAttribute("medId", checkIn.RecordRef), _
                     New XAttribute("drug", checkIn.Owner), _
                     New XAttribute("strength", checkIn.Assignee), _
-                    New XAttribute("original", checkIn.Created.ToString("o")), _
+                    New XAttribute("original", checkIn.DueAt.ToString("o")), _
                     New XAttribute("status", checkIn.Status), _
                     New XAttribute("level", CStr(checkIn.Priority)), _
                     New XAttribute("pass", CStr(checkIn.Level)), _
-                    New XAttribute("lastNotifyAt", checkIn.Due.ToString("o")), _
+                    New XAttribute("lastNotifyAt", checkIn.LastNotifiedAt.ToString("o")), _
                     New XAttribute("paused", checkIn.IsClosed), _
                     New XAttribute("confirmedBy", checkIn.Notes), _
                     New XAttribute("confirmedAt", checkIn.Updated.ToString("o"))))), _

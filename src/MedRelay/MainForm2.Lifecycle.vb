@@ -78,13 +78,13 @@ Partial Public Class MainForm2
         If Date.Today <> PlanDate Then StartNewDay()
         For Each checkIn As Ticket In _checkIns
             If checkIn.Status = PendingStatus Then
-                ' Created holds the check-in's due time, so a pending check-in counts as missed
+                ' DueAt holds the check-in's due time, so a pending check-in counts as missed
                 ' once the grace period has passed since then.
-                If currentTime >= checkIn.Created.Add(GetGracePeriod()) Then HandleMissedCheckIn(checkIn, currentTime)
+                If currentTime >= checkIn.DueAt.Add(GetGracePeriod()) Then HandleMissedCheckIn(checkIn, currentTime)
             ElseIf checkIn.Status = EscalatingStatus Then
-                ' Due is reset whenever a notice goes out, so the escalation interval is measured
+                ' LastNotifiedAt is reset with each notice, so the escalation interval is measured
                 ' from the last notice, not from the dose time.
-                If currentTime >= checkIn.Due.Add(GetEscalationInterval()) Then EscalateCheckIn(checkIn, currentTime)
+                If currentTime >= checkIn.LastNotifiedAt.Add(GetEscalationInterval()) Then EscalateCheckIn(checkIn, currentTime)
             End If
         Next
 
@@ -125,9 +125,9 @@ Partial Public Class MainForm2
     ''' quiet for hours 22 and 23 and for 0 through 6. Equal hours mean no quiet hours.
     ''' </summary>
     Private Function IsQuietHour(ByVal hour As Integer) As Boolean
-        If Not Settings.ShowGrid Then Return False
-        Dim startHour As Integer = Settings.Spacing
-        Dim endHour As Integer = Settings.Margin
+        If Not Settings.QuietHoursEnabled Then Return False
+        Dim startHour As Integer = Settings.QuietStartHour
+        Dim endHour As Integer = Settings.QuietEndHour
         If startHour = endHour Then Return False
         If startHour < endHour Then Return hour >= startHour AndAlso hour < endHour
         Return hour >= startHour OrElse hour < endHour
@@ -151,12 +151,12 @@ Partial Public Class MainForm2
         ' first relative.
         checkIn.Priority = 0
         checkIn.Level = 1
-        ' Overwriting Due with the time the chain started is what starts the escalation interval
+        ' Setting LastNotifiedAt to the time the chain started starts the escalation interval
         ' in OnClockTick.
-        checkIn.Due = atTime
+        checkIn.LastNotifiedAt = atTime
         Dim firstContact As TaggedItem = _contacts(0)
         QueueNotice(firstContact, "Escalation", BuildEscalationMessage(checkIn, 0, 1))
-        AppendLog("Missed check-in: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.Created) & "). Chain started with " & firstContact.Title & ".")
+        AppendLog("Missed check-in: " & checkIn.Owner & " (due " & FormatHourMinute(checkIn.DueAt) & "). Chain started with " & firstContact.Title & ".")
         _isDirty2 = True
     End Sub
 End Class

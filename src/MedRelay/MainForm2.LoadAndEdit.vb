@@ -27,11 +27,11 @@ Partial Public Class MainForm2
             Settings.ThirdLimit = ClampInt(ParseIntOrDefault(ReadAttributeText(settingsElement, "passes"), 3), 1, 10)
             Settings.UseSmoothing = ParseBoolOrDefault(ReadAttributeText(settingsElement, "demoPace"), False)
             Settings.IsEnabled = ParseBoolOrDefault(ReadAttributeText(settingsElement, "broadcast"), True)
-            Settings.ShowGrid = ParseBoolOrDefault(ReadAttributeText(settingsElement, "quietOn"), False)
+            Settings.QuietHoursEnabled = ParseBoolOrDefault(ReadAttributeText(settingsElement, "quietOn"), False)
             ' Quiet-hour bounds are whole hours from 0 to 23, with defaults 22 and 7.
-            Settings.Spacing = ClampInt(ParseIntOrDefault(ReadAttributeText(settingsElement, "quietStart"), 22), 0, 23)
-            Settings.Margin = ClampInt(ParseIntOrDefault(ReadAttributeText(settingsElement, "quietEnd"), 7), 0, 23)
-            Settings.AutoScale = ParseBoolOrDefault(ReadAttributeText(settingsElement, "autoSave"), True)
+            Settings.QuietStartHour = ClampInt(ParseIntOrDefault(ReadAttributeText(settingsElement, "quietStart"), 22), 0, 23)
+            Settings.QuietEndHour = ClampInt(ParseIntOrDefault(ReadAttributeText(settingsElement, "quietEnd"), 7), 0, 23)
+            Settings.AutoSave = ParseBoolOrDefault(ReadAttributeText(settingsElement, "autoSave"), True)
 
             _doses.Clear()
             Dim scheduleElement As XElement = root.Element("schedule")
@@ -78,11 +78,11 @@ Partial Public Class MainForm2
                     _checkIns.Add(New Ticket With {
                         .TicketNumber = ParseIntOrDefault(ReadAttributeText(slotElement, "id"), 0),
                         .RecordRef = ParseIntOrDefault(ReadAttributeText(slotElement, "medId"), 0),
-                        .Created = ParseDateOrDefault(ReadAttributeText(slotElement, "original"), Date.Now),
+                        .DueAt = ParseDateOrDefault(ReadAttributeText(slotElement, "original"), Date.Now),
                         .Status = slotStatus,
                         .Priority = ParseIntOrDefault(ReadAttributeText(slotElement, "level"), 0),
                         .Level = ParseIntOrDefault(ReadAttributeText(slotElement, "pass"), 1),
-                        .Due = ParseDateOrDefault(ReadAttributeText(slotElement, "lastNotifyAt"), Date.Now),
+                        .LastNotifiedAt = ParseDateOrDefault(ReadAttributeText(slotElement, "lastNotifyAt"), Date.Now),
                         .IsClosed = ParseBoolOrDefault(ReadAttributeText(slotElement, "paused"), False),
                         .Updated = ParseDateOrDefault(ReadAttributeText(slotElement, "confirmedAt"), Date.MinValue),
                         .Owner = ReadAttributeText(slotElement, "drug"),
@@ -242,15 +242,15 @@ Partial Public Class MainForm2
         DemoPaceCheck.Checked = Settings.UseSmoothing
         AutoSkipCheckBox.Checked = Settings.IsEnabled
         ' Raises OnQuietHoursChanged when the value changes, which also logs and may save.
-        QuietHoursCheckBox.Checked = Settings.ShowGrid
-        QuietStartPick.Value = Settings.Spacing
-        QuietEndPick.Value = Settings.Margin
+        QuietHoursCheckBox.Checked = Settings.QuietHoursEnabled
+        QuietStartPick.Value = Settings.QuietStartHour
+        QuietEndPick.Value = Settings.QuietEndHour
         ' Quiet-hour bounds can be edited only while quiet hours are on.
         QuietStartPick.Enabled = QuietHoursCheckBox.Checked
         QuietEndPick.Enabled = QuietHoursCheckBox.Checked
         ' Assigning Checked or Value here raises the change handlers when the value differs. Those
         ' handlers can call SaveIfAutoEnabled, and enabling auto-save calls SaveState directly.
-        AutoSaveBox.Checked = Settings.AutoScale
+        AutoSaveBox.Checked = Settings.AutoSave
     End Sub
 
     Private Sub UpdateRulesSummary()
@@ -293,7 +293,7 @@ Partial Public Class MainForm2
     End Sub
 
     Private Sub OnAutoSaveChanged(sender As Object, e As EventArgs) Handles AutoSaveBox.CheckedChanged
-        Settings.AutoScale = AutoSaveBox.Checked
+        Settings.AutoSave = AutoSaveBox.Checked
         ' Turning auto-save on writes the file at once so nothing unsaved is left behind. Turning
         ' it off writes nothing.
         If AutoSaveBox.Checked Then SaveState()
@@ -301,7 +301,7 @@ Partial Public Class MainForm2
     End Sub
 
     Private Sub OnQuietHoursChanged(sender As Object, e As EventArgs) Handles QuietHoursCheckBox.CheckedChanged
-        Settings.ShowGrid = QuietHoursCheckBox.Checked
+        Settings.QuietHoursEnabled = QuietHoursCheckBox.Checked
         QuietStartPick.Enabled = QuietHoursCheckBox.Checked
         QuietEndPick.Enabled = QuietHoursCheckBox.Checked
         AppendLog("Quiet hours " & If(QuietHoursCheckBox.Checked, "enabled (confirmations only).", "disabled."))
@@ -309,12 +309,12 @@ Partial Public Class MainForm2
     End Sub
 
     Private Sub OnQuietStartChanged(sender As Object, e As EventArgs) Handles QuietStartPick.ValueChanged
-        Settings.Spacing = CInt(QuietStartPick.Value)
+        Settings.QuietStartHour = CInt(QuietStartPick.Value)
         SaveIfAutoEnabled()
     End Sub
 
     Private Sub OnQuietEndChanged(sender As Object, e As EventArgs) Handles QuietEndPick.ValueChanged
-        Settings.Margin = CInt(QuietEndPick.Value)
+        Settings.QuietEndHour = CInt(QuietEndPick.Value)
         SaveIfAutoEnabled()
     End Sub
 

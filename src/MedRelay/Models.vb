@@ -35,19 +35,19 @@ Public Class TaggedItem
 End Class
 
 ''' <summary>
-''' One of today's check-ins. Created is the due time, Priority the index of the relative being
-''' asked, Level the pass, Due the time of the last notice, Notes who confirmed and Updated when.
+''' One of today's check-ins. Priority is the index of the relative being asked, Level the pass,
+''' Notes who confirmed and Updated when.
 ''' </summary>
 Public Class Ticket
     Public Property TicketNumber As Integer
     Public Property RecordRef As Integer
     Public Property Owner As String = String.Empty
     Public Property Assignee As String = String.Empty
-    Public Property Created As DateTime
+    Public Property DueAt As DateTime
     Public Property Status As String = String.Empty
     Public Property Priority As Integer
     Public Property Level As Integer
-    Public Property Due As DateTime
+    Public Property LastNotifiedAt As DateTime
     Public Property IsClosed As Boolean
     Public Property Notes As String = String.Empty
     Public Property Updated As DateTime
@@ -67,7 +67,7 @@ End Class
 
 ''' <summary>
 ''' The escalation rules: grace, step and passes, demo pace, confirmation broadcast, quiet hours
-''' (on, start, end) and auto-save.
+''' and auto-save.
 ''' </summary>
 Public Class ExportOptions
     Public Property FirstLimit As Integer = 10
@@ -75,10 +75,10 @@ Public Class ExportOptions
     Public Property ThirdLimit As Integer = 3
     Public Property UseSmoothing As Boolean = False
     Public Property IsEnabled As Boolean = True
-    Public Property ShowGrid As Boolean = False
-    Public Property Spacing As Integer = 22
-    Public Property Margin As Integer = 7
-    Public Property AutoScale As Boolean = True
+    Public Property QuietHoursEnabled As Boolean = False
+    Public Property QuietStartHour As Integer = 22
+    Public Property QuietEndHour As Integer = 7
+    Public Property AutoSave As Boolean = True
 End Class
 
 End Namespace
