@@ -22,9 +22,9 @@ Public Class BillingTests
     End Sub
 
     <Fact>
-    Public Sub FindDuplicateNamesListsEachRepeatedIdOnceInOrderOfItsSecondSighting()
+    Public Sub FindDuplicateInvoiceIdsListsEachRepeatedIdOnceInOrderOfItsSecondSighting()
         Dim batch = {"A", "B", "A", "a", "A", "B"}.Select(Function(id) New Invoice With {.InvoiceId = id}).ToList()
-        Assert.Equal({"A", "B"}, FindDuplicateNames(batch))
+        Assert.Equal({"A", "B"}, FindDuplicateInvoiceIds(batch))
     End Sub
 
     <Fact>

@@ -10,16 +10,16 @@ Public Module InvoiceValidator
 
         ' Client name is checked before the amount, and the first failing result is returned as
         ' is, so a caller gets at most one message.
-        Dim r1 = CreateFieldResult(record.ClientName, NameOf(record.ClientName))
-        If Not r1.Succeeded Then Return r1
+        Dim nameResult = CreateFieldResult(record.ClientName, NameOf(record.ClientName))
+        If Not nameResult.Succeeded Then Return nameResult
 
-        Dim r2 = ValidateAmount(record.Amount)
-        If Not r2.Succeeded Then Return r2
+        Dim amountResult = ValidateAmount(record.Amount)
+        If Not amountResult.Succeeded Then Return amountResult
 
         Return result
     End Function
 
-    Function FindDuplicateNames(batch As List(Of Invoice)) As List(Of String)
+    Function FindDuplicateInvoiceIds(batch As List(Of Invoice)) As List(Of String)
 
         Dim errors As New List(Of String)
         Dim seen As New HashSet(Of String)

@@ -19,8 +19,7 @@ Public Module TextFormatter
                 cleanRow.Add(f)
             Next
 
-            Dim lineString As String = "" & String.Join(",", cleanRow) & ""
-            lines.Add(lineString)
+            lines.Add(String.Join(",", cleanRow))
         Next
 
         Return String.Join(Environment.NewLine, lines)
@@ -39,11 +38,8 @@ Public Module TextFormatter
 
         For Each kvp In fields
             count += 1
-            Dim key As String = kvp.Key
-            Dim val As String = kvp.Value
-
-            Dim escapedKey As String = """" & EscapeJson(key) & """"
-            Dim escapedVal As String = """" & EscapeJson(val) & """"
+            Dim escapedKey As String = """" & EscapeJson(kvp.Key) & """"
+            Dim escapedVal As String = """" & EscapeJson(kvp.Value) & """"
 
             ' The last pair gets no trailing comma; with three pairs, commas follow only the first
             ' two.
